@@ -119,7 +119,7 @@ Public Class Form1
         Dim ImgPath, SettingIni As String
         Dim ImgCheck As String = String.Empty
         SettingIni = Application.StartupPath + "\Setting.ini"
-        ImgPath = Application.StartupPath + "\favicon"
+        ImgPath = Path.Combine(Application.StartupPath, "favicon")
 
         'フォルダ無ければ作成
         If Not IO.Directory.Exists(ImgPath) Then
@@ -143,7 +143,7 @@ Public Class Form1
             End If
 
             'アイコン存在確認
-            Dim PathName As String = Application.StartupPath & "\favicon\" & ReadIcon
+            Dim PathName As String = Path.Combine(ImgPath, ReadIcon)
             'アイコン無ければターゲット作成
             If Not IO.File.Exists(PathName) Then
                 ' A missing icon is replaced by the Blank resource written to the same path, and
@@ -742,7 +742,7 @@ Public Class Form1
     'およみ メニュー
     Private Sub お読みToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles お読みToolStripMenuItem.Click
         Dim DirPath As String = Application.StartupPath
-        Dim PDF As String = DirPath & "\ReadMe.txt"
+        Dim PDF As String = Path.Combine(DirPath, "ReadMe.txt")
         If File.Exists(PDF) Then
             System.Diagnostics.Process.Start(PDF)
         Else

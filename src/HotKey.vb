@@ -61,8 +61,8 @@ Public Class HotKey
                 Next
                 ' The last part is always taken as the key itself. Earlier parts that are not
                 ' modifier names add nothing.
-                parts(parts.Count - 1) = StrKeyReN(parts(parts.Count - 1))
-                keyName2 = StrKeyToKey(parts(parts.Count - 1))
+                parts(parts.Count - 1) = Methods.StrKeyReN(parts(parts.Count - 1))
+                keyName2 = Methods.StrKeyToKey(parts(parts.Count - 1))
             Else
                 ' A setting without "+" is converted as a single key with no modifiers.
                 modifiers = 0

@@ -76,6 +76,36 @@ Public Class kueri
         End If
     End Sub
 
+    Private Sub ButtonAdd_Click(sender As Object, e As EventArgs)
+        '入力された検索クリエをツールバーとListView1に追加する
+        Dim SiteUrl As String = TextBox1.Text
+        Dim ImgPath As String = Path.Combine(Application.StartupPath, "favicon", StrToMD5(SiteUrl) & ".png")
+        If TextBox1.Tag <> "" Then
+            '一覧から選んだサイトの画像を使う
+            ImageList2.Images(TextBox1.Tag).Save(ImgPath, Imaging.ImageFormat.Png)
+        ElseIf CheckFavi.Checked Then
+            Favicon.GetFavicon(SiteUrl, ImgPath)
+        End If
+        '取得出来なければ空白の画像
+        If Not File.Exists(ImgPath) Then My.Resources.Blank.Save(ImgPath)
+
+        Dim NewButton As New ToolStripButton
+        Dim Stm As New FileStream(ImgPath, FileMode.Open, FileAccess.Read)
+        NewButton.Tag = New String() {SiteUrl, ComboBox1.Text}
+        NewButton.Image = Image.FromStream(Stm)
+        NewButton.Image.Tag = ImgPath
+        NewButton.ToolTipText = TextBox2.Text
+        Stm.Close()
+        AddHandler NewButton.Click, AddressOf Form1.Icon_Click
+        Form1.ToolStrip1.Items.Add(NewButton)
+
+        ImageList1.Images.Add(ImgPath, NewButton.Image)
+        ListView1.Items.Add(New ListViewItem(New String() {SiteUrl, TextBox2.Text, ComboBox1.Text}, ImgPath))
+
+        '次の入力の為の後処理
+        TextBox1.Text = "" : TextBox2.Text = ""
+    End Sub
+
     ''' <summary>
     ''' Encoding.ASCII turns every non-ASCII character into '?', so only the ASCII form of the
     ''' string affects the hash. BitConverter gives 16 bytes as "A1-B2-..." (47 chars), and the
