@@ -744,7 +744,12 @@ Public Class Form1
         Dim DirPath As String = Application.StartupPath
         Dim PDF As String = Path.Combine(DirPath, "ReadMe.txt")
         If File.Exists(PDF) Then
-            System.Diagnostics.Process.Start(PDF)
+            ' Opening it needs a program associated with .txt files, which a host may lack.
+            Try
+                System.Diagnostics.Process.Start(PDF)
+            Catch ex As Exception
+                MessageBox.Show("ReadMe を開けませんでした。", "実行出来ませんでした")
+            End Try
         Else
             MessageBox.Show("ReadMe が見つかりません。", "エラー")
         End If

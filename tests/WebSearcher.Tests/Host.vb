@@ -1,0 +1,95 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Starts the program's forms as the program joins them (its default instances), from a Setting.ini
+''' that a test writes beside the runner, and answers the message boxes that the program shows.
+''' </summary>
+Friend Module Host
+
+    ''' <summary>What the next message boxes are answered with.</summary>
+    Public Answer As DialogResult = DialogResult.OK
+    ''' <summary>The texts of the message boxes answered since the last Start.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly Answerer As New Threading.Timer(AddressOf AnswerBoxes, Nothing, 50, 50)
+
+    Public ReadOnly Property Forms As Web_Searcher.My.MyProject.MyForms
+        Get
+            Return Web_Searcher.My.MyProject.Forms
+        End Get
+    End Property
+
+    Public ReadOnly Property Dir As String
+        Get
+            Return Application.StartupPath
+        End Get
+    End Property
+
+    Public ReadOnly Property Browser As String
+        Get
+            Return Path.Combine(Dir, "browser.sh")
+        End Get
+    End Property
+
+    ''' <summary>Writes Setting.ini, drops the forms of an earlier start and loads Form1.</summary>
+    Public Function Start(ini As String, Optional icons As String() = Nothing) As Web_Searcher.Form1
+        Forms.Form1 = Nothing
+        Forms.kueri = Nothing
+        Forms.Options = Nothing
+        Forms.MouseGesture = Nothing
+        Forms.ScreenCapture = Nothing
+        Forms.Ver = Nothing
+        If Directory.Exists(Path.Combine(Dir, "favicon")) Then Directory.Delete(Path.Combine(Dir, "favicon"), True)
+        Directory.CreateDirectory(Path.Combine(Dir, "favicon"))
+        For Each name As String In If(icons, New String() {})
+            Using b As New Bitmap(16, 16)
+                b.SetPixel(0, 0, Color.Red)
+                b.Save(Path.Combine(Dir, "favicon", name), Imaging.ImageFormat.Png)
+            End Using
+        Next
+        File.Delete(Path.Combine(Dir, "browser.log"))
+        File.WriteAllText(Path.Combine(Dir, "Setting.ini"), ini.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf))
+        SyncLock Messages
+            Messages.Clear()
+        End SyncLock
+        Answer = DialogResult.OK
+        Dim f = Forms.Form1
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>The lines that the browser stand-in logged, waiting a while for the first.</summary>
+    Public Function BrowserLog(Optional lines As Integer = 1) As String()
+        Dim logPath = Path.Combine(Dir, "browser.log")
+        For i = 1 To 100
+            If File.Exists(logPath) AndAlso File.ReadAllLines(logPath).Length >= lines Then Exit For
+            Thread.Sleep(50)
+        Next
+        Return If(File.Exists(logPath), File.ReadAllLines(logPath), New String() {})
+    End Function
+
+    ''' <summary>Calls a form's own (private) event handler, as the control's event would.</summary>
+    Public Sub Raise(target As Object, handler As String, ParamArray args As Object())
+        target.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
+    End Sub
+
+    Private Sub AnswerBoxes(state As Object)
+        Try
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                If f.GetType().Name = "MessageBoxForm" AndAlso f.IsHandleCreated Then
+                    f.BeginInvoke(New MethodInvoker(Sub() Close(f)))
+                End If
+            Next
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+
+    Private Sub Close(box As Form)
+        If box.IsDisposed OrElse box.DialogResult <> DialogResult.None Then Return
+        SyncLock Messages
+            Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
+        End SyncLock
+        box.DialogResult = Answer
+    End Sub
+End Module
