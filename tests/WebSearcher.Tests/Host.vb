@@ -74,6 +74,32 @@ Friend Module Host
         target.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
     End Sub
 
+    ''' <summary>Clicks an item with a real mouse button (1 left, 2 middle) through xdotool.</summary>
+    Public Sub Click(item As ToolStripItem, Optional button As Integer = 1)
+        Dim b = item.Bounds
+        Dim p = item.Owner.PointToScreen(New Point(b.X + b.Width \ 2, b.Y + b.Height \ 2))
+        Using x = Process.Start("xdotool", $"mousemove {p.X} {p.Y} click {button}")
+            x.WaitForExit()
+        End Using
+        Pump()
+    End Sub
+
+    ''' <summary>Lets the forms handle what is queued for them for a while.</summary>
+    Public Sub Pump(Optional ms As Integer = 300)
+        Dim until = Date.Now.AddMilliseconds(ms)
+        While Date.Now < until
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+    End Sub
+
+    ''' <summary>Presses a key in Form1's search box, as its KeyDown event would.</summary>
+    Public Function Press(f As Web_Searcher.Form1, key As Keys) As KeyEventArgs
+        Dim e As New KeyEventArgs(key)
+        Raise(f, "ToolStripComboBox1_KeyDown", f.ToolStripComboBox1, e)
+        Return e
+    End Function
+
     Private Sub AnswerBoxes(state As Object)
         Try
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
