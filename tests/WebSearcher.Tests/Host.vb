@@ -11,6 +11,8 @@ Friend Module Host
     Public Answer As DialogResult = DialogResult.OK
     ''' <summary>The texts of the message boxes answered since the last Start.</summary>
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>The file that the next file dialog opens; Nothing cancels it.</summary>
+    Public FileAnswer As String
     Private ReadOnly Answerer As New Threading.Timer(AddressOf AnswerBoxes, Nothing, 50, 50)
 
     Public ReadOnly Property Forms As Web_Searcher.My.MyProject.MyForms
@@ -33,12 +35,7 @@ Friend Module Host
 
     ''' <summary>Writes Setting.ini, drops the forms of an earlier start and loads Form1.</summary>
     Public Function Start(ini As String, Optional icons As String() = Nothing) As Web_Searcher.Form1
-        Forms.Form1 = Nothing
-        Forms.kueri = Nothing
-        Forms.Options = Nothing
-        Forms.MouseGesture = Nothing
-        Forms.ScreenCapture = Nothing
-        Forms.Ver = Nothing
+        CloseAll()
         If Directory.Exists(Path.Combine(Dir, "favicon")) Then Directory.Delete(Path.Combine(Dir, "favicon"), True)
         Directory.CreateDirectory(Path.Combine(Dir, "favicon"))
         For Each name As String In If(icons, New String() {})
@@ -53,6 +50,7 @@ Friend Module Host
             Messages.Clear()
         End SyncLock
         Answer = DialogResult.OK
+        FileAnswer = Nothing
         Dim f = Forms.Form1
         f.Show()
         Application.DoEvents()
@@ -100,15 +98,54 @@ Friend Module Host
         Return e
     End Function
 
+    ''' <summary>A red square picture.</summary>
+    Public Function Filled(size As Integer) As Bitmap
+        Dim b As New Bitmap(size, size)
+        Using g = Graphics.FromImage(b)
+            g.Clear(Color.Red)
+        End Using
+        Return b
+    End Function
+
+    Public Sub StopAnswering()
+        Using done As New ManualResetEvent(False)
+            Answerer.Dispose(done)
+            done.WaitOne()
+        End Using
+    End Sub
+
+    Public Sub CloseAll()
+        Forms.kueri = Nothing
+        Forms.Options = Nothing
+        Forms.MouseGesture = Nothing
+        Forms.ScreenCapture = Nothing
+        Forms.Ver = Nothing
+        Forms.Form1 = Nothing
+    End Sub
+
     Private Sub AnswerBoxes(state As Object)
         Try
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                 If f.GetType().Name = "MessageBoxForm" AndAlso f.IsHandleCreated Then
                     f.BeginInvoke(New MethodInvoker(Sub() Close(f)))
+                ElseIf f.GetType().Name = "DialogForm" AndAlso f.IsHandleCreated Then
+                    f.BeginInvoke(New MethodInvoker(Sub() Choose(f)))
                 End If
             Next
         Catch ex As InvalidOperationException
         End Try
+    End Sub
+
+    Private Sub Choose(dialogForm As Form)
+        If dialogForm.IsDisposed OrElse Not dialogForm.Visible Then Return
+        Dim dialog = dialogForm.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialogForm)
+        Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog)
+        If TypeOf dialog Is FileDialog AndAlso FileAnswer IsNot Nothing Then
+            CType(field("fileNameComboBox"), ComboBox).Text = FileAnswer
+            CType(field("openSaveButton"), Button).PerformClick()
+        Else
+            dialogForm.DialogResult = DialogResult.Cancel
+        End If
     End Sub
 
     Private Sub Close(box As Form)
@@ -119,3 +156,18 @@ Friend Module Host
         box.DialogResult = Answer
     End Sub
 End Module
+
+' All tests share the program's default instances, so they run as one collection, and its forms are
+' closed at the end (Mono's finalizers fail on forms left open at exit).
+<CollectionDefinition("Program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of ProgramForms)
+End Class
+
+Public Class ProgramForms
+    Implements IDisposable
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+        StopAnswering()
+    End Sub
+End Class
