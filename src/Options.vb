@@ -86,14 +86,6 @@ Public Class Options
         With Form1.TSSBrowser
             Form1.OInfo.Browser = Browser
 
-            '既定ブラウザをセットアップ
-            Dim i As Integer = ComboBrowser.SelectedIndex
-            ' These read the menu before it is rebuilt below. Index i assumes the menu lines up
-            ' with the combo: default browser at 0, then the Browser list in order.
-            .Tag = .DropDownItems.Item(i).Tag
-            .ToolTipText = .DropDownItems.Item(i).Text
-            .Image = .DropDownItems.Item(i).Image
-
             '一旦クリア、アイコンセットアップ
             .DropDownItems.Clear()
             .DropDownItems.Add("既定ブラウザ")
@@ -112,6 +104,14 @@ Public Class Options
                 Dim ic As Icon = Icon.ExtractAssociatedIcon(ST)
                 .DropDownItems(ii).Image = ic.ToBitmap
             Next
+
+            '既定ブラウザをセットアップ
+            Dim i As Integer = ComboBrowser.SelectedIndex
+            ' Read from the rebuilt menu, which lines up with the combo: default browser at 0,
+            ' then the Browser list in order.
+            .Tag = .DropDownItems.Item(i).Tag
+            .ToolTipText = .DropDownItems.Item(i).Text
+            .Image = .DropDownItems.Item(i).Image
             ' With only the default entry there is nothing to switch between, so the button is
             ' hidden.
             If ComboBrowser.Items.Count = 1 Then
