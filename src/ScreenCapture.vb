@@ -93,10 +93,11 @@ Public Class ScreenCapture
         SendKeys.SendWait(IIf(ForA = True, "^{PRTSC}", "%{PRTSC}"))
         System.Windows.Forms.Application.DoEvents()
 
-        Dim mData As IDataObject = Clipboard.GetDataObject
-        Dim cimg As Image = CType(mData.GetData(DataFormats.Bitmap), Image)
-
         Try
+            ' A clipboard without data gives no data object on some hosts.
+            Dim mData As IDataObject = Clipboard.GetDataObject
+            Dim cimg As Image = CType(mData.GetData(DataFormats.Bitmap), Image)
+
             ' Exs must match one of the ComboExs items exactly, upper case included, because the
             ' file name uses the lower-case form.
             Select Case cInfo.Exs

@@ -82,6 +82,12 @@ Friend Module Host
         Pump()
     End Sub
 
+    ''' <summary>Marks a context menu as opened on a control, as a right click on it does (Mono's text
+    ''' boxes show a menu of their own instead).</summary>
+    Public Sub OpenedOn(menu As ContextMenuStrip, c As Control)
+        GetType(ContextMenuStrip).GetMethod("SetSourceControl", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(menu, {c})
+    End Sub
+
     ''' <summary>Lets the forms handle what is queued for them for a while.</summary>
     Public Sub Pump(Optional ms As Integer = 300)
         Dim until = Date.Now.AddMilliseconds(ms)
