@@ -60,10 +60,10 @@ Public Class ScreenCapture
 
         '設定されたパスが不在の場合は初期化を行う
         If IO.Directory.Exists(cInfo.Path) = False Then
-            Full = Application.StartupPath & "\ScreenCapture\"
+            Full = IO.Path.Combine(Application.StartupPath, "ScreenCapture") & IO.Path.DirectorySeparatorChar
             IO.Directory.CreateDirectory(Full)
         Else
-            Full = cInfo.Path & "\"
+            Full = cInfo.Path & IO.Path.DirectorySeparatorChar
         End If
 
         If cInfo.Mode = True Then

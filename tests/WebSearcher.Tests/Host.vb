@@ -11,8 +11,8 @@ Friend Module Host
     Public Answer As DialogResult = DialogResult.OK
     ''' <summary>The texts of the message boxes answered since the last Start.</summary>
     Public ReadOnly Messages As New List(Of String)
-    ''' <summary>The file that the next file dialog opens; Nothing cancels it.</summary>
-    Public FileAnswer As String
+    ''' <summary>What the next common dialog picks: a file or folder path, or a colour; Nothing cancels it.</summary>
+    Public Choice As Object
     Private ReadOnly Answerer As New Threading.Timer(AddressOf AnswerBoxes, Nothing, 50, 50)
 
     Public ReadOnly Property Forms As Web_Searcher.My.MyProject.MyForms
@@ -50,7 +50,7 @@ Friend Module Host
             Messages.Clear()
         End SyncLock
         Answer = DialogResult.OK
-        FileAnswer = Nothing
+        Choice = Nothing
         Dim f = Forms.Form1
         f.Show()
         Application.DoEvents()
@@ -145,12 +145,15 @@ Friend Module Host
     Private Sub Choose(dialogForm As Form)
         If dialogForm.IsDisposed OrElse Not dialogForm.Visible Then Return
         Dim dialog = dialogForm.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialogForm)
-        Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog)
-        If TypeOf dialog Is FileDialog AndAlso FileAnswer IsNot Nothing Then
-            CType(field("fileNameComboBox"), ComboBox).Text = FileAnswer
-            CType(field("openSaveButton"), Button).PerformClick()
-        Else
+        Dim field = Function(type As Type, name As String) type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic)
+        If Choice Is Nothing Then
             dialogForm.DialogResult = DialogResult.Cancel
+        ElseIf TypeOf dialog Is FileDialog Then
+            CType(field(GetType(FileDialog), "fileNameComboBox").GetValue(dialog), ComboBox).Text = Choice
+            CType(field(GetType(FileDialog), "openSaveButton").GetValue(dialog), Button).PerformClick()
+        Else
+            If TypeOf dialog Is ColorDialog Then dialog.Color = Choice Else dialog.SelectedPath = Choice
+            dialogForm.DialogResult = DialogResult.OK
         End If
     End Sub
 

@@ -224,7 +224,7 @@ URL3=http://c.example/?q=%s
         For Each row In {0, 1}
             k.ListView1.SelectedItems.Clear()
             k.ListView1.Items(row).Selected = True
-            FileAnswer = {picture, icon}(row)
+            Choice = {picture, icon}(row)
             k.アイコンToolStripMenuItem.PerformClick()
             Assert.Equal(Color.Red.ToArgb, Pixel(f.ToolStrip1.Items(3 + row)))
             Using png As New Bitmap(Path.Combine(Dir, "favicon", {"a.png", "b.png"}(row)))
@@ -234,7 +234,7 @@ URL3=http://c.example/?q=%s
         Next
         k.ListView1.SelectedItems.Clear()
         k.ListView1.Items(2).Selected = True
-        FileAnswer = notPicture
+        Choice = notPicture
         k.アイコンToolStripMenuItem.PerformClick()
         Assert.StartsWith("画像を変換出来ませんでした。", Assert.Single(Messages))
         Assert.NotEqual(Color.Red.ToArgb, Pixel(f.ToolStrip1.Items(5)))

@@ -90,7 +90,7 @@ URL2=http://b.example/?q=%s
         Dim o = Open(f)
         Dim second = Path.Combine(Dir, "other.sh")
         File.Copy(Browser, second, True)
-        FileAnswer = second
+        Choice = second
         o.ButtBrowser.PerformClick()
         Assert.Equal({"既定ブラウザ", "browser", "other"}, o.ComboBrowser.Items.Cast(Of String).ToArray())
 
