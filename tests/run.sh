@@ -13,7 +13,7 @@ if [ -z "${DISPLAY:-}" ]; then
   sleep 1
 fi
 cd tests/WebSearcher.Tests/bin/Debug/net48
-MONO_IOMAP=all timeout 900 mono xunit.console.exe WebSearcher.Tests.dll -noappdomain -parallel none ${XUNIT_ARGS:-} | tee xunit.out
+MONO_IOMAP=all timeout -s QUIT -k 20 600 mono xunit.console.exe WebSearcher.Tests.dll -noappdomain -parallel none ${XUNIT_ARGS:-} | tee xunit.out
 # the summary as a plain "N passed, N failed" line
 sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' xunit.out |
   awk '{print "xunit: " $1-$2-$3-$4 " passed, " $2+$3 " failed, " $4 " skipped"}'

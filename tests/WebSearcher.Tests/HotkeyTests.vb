@@ -125,6 +125,14 @@ Public Class HotkeyTests
                         GetType(HotKey).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.myHotKey, {m})
                         Pump(100)
                     End Sub
+        ' the capture keys call the capture, which makes its default folder when none is set
+        For Each action In {"CapFull", "CapActi"}
+            If Directory.Exists(Path.Combine(Dir, "ScreenCapture")) Then Directory.Delete(Path.Combine(Dir, "ScreenCapture"), True)
+            Threading.Thread.Sleep(150)
+            press(action)
+            Assert.True(Directory.Exists(Path.Combine(Dir, "ScreenCapture")))
+        Next
+
         press("ToolVie")
         Assert.False(f.Visible)
         press("ToolVie")
@@ -139,14 +147,6 @@ Public Class HotkeyTests
         press("GesOnOf")
         Assert.False(Forms.MouseGesture.CheckMG.Checked)
         Assert.Equal({"PlaySound DeviceConnect flags=65538", "PlaySound DeviceDisconnect flags=65538"}, Logged().Where(Function(l) l.StartsWith("PlaySound")).ToArray())
-
-        ' the capture keys call the capture, which makes its default folder when none is set
-        For Each action In {"CapFull", "CapActi"}
-            If Directory.Exists(Path.Combine(Dir, "ScreenCapture")) Then Directory.Delete(Path.Combine(Dir, "ScreenCapture"), True)
-            Threading.Thread.Sleep(150)
-            press(action)
-            Assert.True(Directory.Exists(Path.Combine(Dir, "ScreenCapture")))
-        Next
     End Sub
 
     <Fact>
