@@ -14,6 +14,7 @@ Friend Module Host
     ''' <summary>What the next common dialog picks: a file or folder path, or a colour; Nothing cancels it.</summary>
     Public Choice As Object
     Private ReadOnly Answerer As New Threading.Timer(AddressOf AnswerBoxes, Nothing, 50, 50)
+    Private ReadOnly DialogSeen As New Dictionary(Of Form, Date)
 
     Public ReadOnly Property Forms As Web_Searcher.My.MyProject.MyForms
         Get
@@ -135,7 +136,9 @@ Friend Module Host
                 If f.GetType().Name = "MessageBoxForm" AndAlso f.IsHandleCreated Then
                     f.BeginInvoke(New MethodInvoker(Sub() Close(f)))
                 ElseIf f.GetType().Name = "DialogForm" AndAlso f.IsHandleCreated Then
-                    f.BeginInvoke(New MethodInvoker(Sub() Choose(f)))
+                    ' a dialog is answered once it has settled (Mono's file dialog fills its view in the background)
+                    If Not DialogSeen.ContainsKey(f) Then DialogSeen(f) = Date.Now
+                    If Date.Now - DialogSeen(f) > TimeSpan.FromMilliseconds(500) Then f.BeginInvoke(New MethodInvoker(Sub() Choose(f)))
                 End If
             Next
         Catch ex As InvalidOperationException

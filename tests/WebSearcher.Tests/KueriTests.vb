@@ -217,7 +217,9 @@ URL3=http://c.example/?q=%s
     Public Sub ChangeIconTurnsAPictureOrAnIconIntoTheButtonsPng()
         Dim f As Form1 = Nothing
         Dim k = Open(f)
-        Dim picture = Path.Combine(Dir, "red.bmp"), icon = Path.Combine(Dir, "red.ico"), notPicture = Path.Combine(Dir, "text.ico")
+        ' kept out of the dialog's first folder: Mono's file dialog can hang when closed while it makes thumbnails
+        Dim pictures = Directory.CreateDirectory(Path.Combine(Dir, "pictures")).FullName
+        Dim picture = Path.Combine(pictures, "red.bmp"), icon = Path.Combine(pictures, "red.ico"), notPicture = Path.Combine(pictures, "text.ico")
         Filled(32).Save(picture, Imaging.ImageFormat.Bmp)
         File.WriteAllBytes(icon, RedIcon())
         File.WriteAllText(notPicture, "neither")
