@@ -1002,7 +1002,7 @@ Public Class Form1
     End Sub
 
     '中クリック起動
-    Private Sub MenuItem_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Friend Sub MenuItem_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
         If (MouseButtons And MouseButtons.Middle) = MouseButtons.Middle Then
             Dim BrowserPath As Object = CType(sender, System.Windows.Forms.ToolStripMenuItem).Tag

@@ -47,8 +47,9 @@ Public Class Options
             ComboEnter.SelectedIndex = 0
         End Try
 
-        Browser = Form1.OInfo.Browser
-        If Browser Is Nothing Then Exit Sub
+        ' The dialog edits a copy; only 設定適応 (BrowserSet) hands it to the toolbar.
+        If Form1.OInfo.Browser Is Nothing Then Exit Sub
+        Browser = New List(Of String)(Form1.OInfo.Browser)
         Dim ii As Integer
         For Each st As String In Browser
             Dim ic As Icon = Icon.ExtractAssociatedIcon(st)
@@ -84,13 +85,14 @@ Public Class Options
 
     Private Sub BrowserSet()
         With Form1.TSSBrowser
-            Form1.OInfo.Browser = Browser
+            Form1.OInfo.Browser = New List(Of String)(Browser)
 
             '一旦クリア、アイコンセットアップ
             .DropDownItems.Clear()
             .DropDownItems.Add("既定ブラウザ")
             .DropDownItems(0).Tag = "既定ブラウザ"
             .DropDownItems(0).Image = ImageBrowser.Images(0)
+            AddHandler .DropDownItems(0).MouseDown, AddressOf Form1.MenuItem_MouseDown
 
             'リストにしたブラウザ一覧を追加
             Dim ii As Integer
@@ -103,6 +105,7 @@ Public Class Options
                 .DropDownItems(ii).Tag = ST
                 Dim ic As Icon = Icon.ExtractAssociatedIcon(ST)
                 .DropDownItems(ii).Image = ic.ToBitmap
+                AddHandler .DropDownItems(ii).MouseDown, AddressOf Form1.MenuItem_MouseDown
             Next
 
             '既定ブラウザをセットアップ

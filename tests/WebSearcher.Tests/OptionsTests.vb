@@ -105,6 +105,16 @@ URL2=http://b.example/?q=%s
         Assert.Equal({"既定ブラウザは削除できません。", "browser を削除しますか？", "browser を削除しますか？"}, Messages.ToArray())
         Assert.Equal({"既定ブラウザ", "other"}, o.ComboBrowser.Items.Cast(Of String).ToArray())
 
+        ' 閉じる drops the changes: the toolbar keeps its list, and the next visit starts from it
+        o.ButtClose.PerformClick()
+        Assert.Equal({Browser}, f.OInfo.Browser.ToArray())
+        f.オプションToolStripMenuItem.PerformClick()
+        o = Forms.Options
+        Assert.Equal({"既定ブラウザ", "browser"}, o.ComboBrowser.Items.Cast(Of String).ToArray())
+        o.ButtBrowser.PerformClick()
+        o.ComboBrowser.SelectedIndex = 1
+        Raise(o, "ComboBrowser_KeyDown", o.ComboBrowser, New KeyEventArgs(Keys.Delete))
+
         ' the browser added in this visit is chosen
         o.ComboBrowser.SelectedIndex = 1
         o.ButtonOK.PerformClick()
@@ -112,6 +122,18 @@ URL2=http://b.example/?q=%s
         Assert.Equal(second, f.TSSBrowser.Tag)
         Assert.Equal("other", f.TSSBrowser.ToolTipText)
         Assert.Equal({"既定ブラウザ", "other"}, f.TSSBrowser.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray())
+        ' after 設定適応, later changes in the same visit again wait for it
+        Raise(o, "ComboBrowser_KeyDown", o.ComboBrowser, New KeyEventArgs(Keys.Delete))
+        o.ButtClose.PerformClick()
+        Assert.Equal({second}, f.OInfo.Browser.ToArray())
+        ' a rebuilt entry starts its browser with the middle button
+        f.TSSBrowser.ShowDropDown()
+        Pump()
+        Click(f.TSSBrowser.DropDownItems(1), 2)
+        f.TSSBrowser.HideDropDown()
+        ' the pointer is moved off, so that it selects no item of the next test's toolbar
+        Process.Start("xdotool", "mousemove 1200 780").WaitForExit()
+        Assert.Equal({""}, BrowserLog())
         f.ToolStripComboBox1.Text = "b"
         f.ToolStrip1.Items(3).PerformClick()
         Assert.Equal({"http://a.example/?q=b"}, File.ReadAllLines(Path.Combine(Dir, "browser.log")).Where(Function(l) l.StartsWith("http://a.example/?q=b")).ToArray())
