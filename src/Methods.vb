@@ -202,7 +202,7 @@ Public Class Methods
                 Syu = String.Join(" + ", CType(SyuAL.ToArray(GetType(String)), String()))
                 If Key = "" Then
                     TextC.Text = Syu
-                ElseIf Key = "PrintScreen" Then
+                ElseIf Key = "PrintScreen" And Syu = "" Then
                     TextC.Text = "PrintScreen"
                     Return 1
                 Else

@@ -409,6 +409,7 @@ Public Class MouseGesture
         '部分一致登録処理
         ittiMode = False
         ButtonAdd.PerformClick()
+        ittiMode = True
     End Sub
 
     ''' <summary>

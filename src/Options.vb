@@ -323,18 +323,13 @@ Public Class Options
     Private Sub ButtHotOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles ButtHotOK.Click
 
+        Form1.HotInfo.CBFocue = TextFocus.Text
+        Form1.HotInfo.ToolVie = TextView.Text
+        Form1.HotInfo.GesOnOf = TextGes.Text
         'テキストから直に隠し文字を入れた場合の元
-        If TextFocus.ForeColor = Color.SeaGreen Then
-            Form1.HotInfo.CBFocue = "None"
-        ElseIf TextView.ForeColor = Color.SeaGreen Then
-            Form1.HotInfo.ToolVie = "None"
-        ElseIf TextGes.ForeColor = Color.SeaGreen Then
-            Form1.HotInfo.GesOnOf = "None"
-        Else
-            Form1.HotInfo.CBFocue = TextFocus.Text
-            Form1.HotInfo.ToolVie = TextView.Text
-            Form1.HotInfo.GesOnOf = TextGes.Text
-        End If
+        If TextFocus.ForeColor = Color.SeaGreen Then Form1.HotInfo.CBFocue = "None"
+        If TextView.ForeColor = Color.SeaGreen Then Form1.HotInfo.ToolVie = "None"
+        If TextGes.ForeColor = Color.SeaGreen Then Form1.HotInfo.GesOnOf = "None"
         ' Hotkeys are registered only here; ButtonOK_Click does not touch them.
         Form1.myHotKey.NewHotKey(Form1.HotInfo)
     End Sub

@@ -76,6 +76,9 @@ Public Class HotkeyTests
         Focus(s.TextActi)
         Combo(s, Keys.RMenu, Keys.F11)
         Assert.Equal("Alt + F11", s.TextActi.Text)
+        ' PrintScreen alone is allowed, and with a modifier it reads as any other key does
+        Combo(s, Keys.LMenu, Keys.PrintScreen)
+        Assert.Equal("Alt + PrintScreen", s.TextActi.Text)
     End Sub
 
     ''' <summary>What the stand-in logged, with each hotkey id replaced by its action's name.</summary>
@@ -105,6 +108,13 @@ Public Class HotkeyTests
         Assert.Equal(earlier.Select(Function(id) "UnregisterHotKey " & id).ToArray(), Logged().Take(5).ToArray())
         Assert.Equal({"RegisterHotKey CapFull modifiers=0 vk=44", "RegisterHotKey CapActi modifiers=1 vk=44", "RegisterHotKey CBFocus modifiers=9 vk=187",
                       "RegisterHotKey ToolVie modifiers=2 vk=86", "RegisterHotKey GesOnOf modifiers=4 vk=28"}, Registered(f).Skip(5).ToArray())
+        ' each box is applied on its own: one on its prompt gives "None", the others their text
+        o.TextFocus.Text = "Ctrl + Shift + G"
+        o.TextView.Text = ""
+        o.TextGes.Text = ""
+        File.Delete(WinApiLog)
+        o.ButtHotOK.PerformClick()
+        Assert.Equal({"RegisterHotKey CBFocus modifiers=6 vk=71", "RegisterHotKey ToolVie modifiers=0 vk=0", "RegisterHotKey GesOnOf modifiers=0 vk=0"}, Registered(f).Skip(7).ToArray())
 
         f.キャプToolStripMenuItem.PerformClick()
         Dim s = Forms.ScreenCapture
@@ -180,12 +190,14 @@ Public Class HotkeyTests
 
         Key(mg, Keys.Left)
         mg.ComboSP.SelectedIndex = 0
-        mg.ButtonAdd.PerformClick()
+        mg.ButtonAd.PerformClick()
         Focus(mg.TextGes)
         Key(mg, Keys.Down)
         mg.ButtonAdd.PerformClick()
         Assert.Equal({"ジェスチャー方向を設定して下さい", "キー入力を設定して下さい。", "同一のジェスチャーが既に登録されてます。"}, Messages.ToArray())
         Assert.Equal("ツールバー表示切替", mg.ListView1.Items(2).SubItems(1).Tag)
+        ' a refused partial registration leaves no partial mode behind
+        Assert.Equal("完全", mg.ListView1.Items(2).SubItems(2).Text)
 
         mg.ListView1.Items(0).Selected = True
         mg.ListView1.Items(2).Selected = True
