@@ -86,8 +86,12 @@ Public Class kueri
         ElseIf CheckFavi.Checked Then
             Favicon.GetFavicon(SiteUrl, ImgPath)
         End If
-        '取得出来なければ空白の画像
-        If Not File.Exists(ImgPath) Then My.Resources.Blank.Save(ImgPath)
+        '取得出来なければ（画像でなければ）空白の画像
+        Try
+            Image.FromFile(ImgPath).Dispose()
+        Catch ex As Exception
+            My.Resources.Blank.Save(ImgPath)
+        End Try
 
         Dim NewButton As New ToolStripButton
         Dim Stm As New FileStream(ImgPath, FileMode.Open, FileAccess.Read)

@@ -145,6 +145,13 @@ URL3=http://c.example/?q=%s
         Dim added = Add(k, "http://127.0.0.1/none?q=%s")
         Assert.Equal(Color.White.ToArgb, Pixel(added))
         Assert.Equal(7, f.ToolStrip1.Items.Count)
+
+        ' so does one whose favicon.ico is a page, with no icon link on the site's page
+        Using site As New Site(New Dictionary(Of String, Byte()) From {{"/favicon.ico", Text.Encoding.ASCII.GetBytes("<html>not an icon</html>")}})
+            added = Add(k, "http://127.0.0.1/soft404?q=%s")
+        End Using
+        Assert.Equal(Color.White.ToArgb, Pixel(added))
+        Assert.Equal(8, f.ToolStrip1.Items.Count)
     End Sub
 
     <Fact>
