@@ -83,6 +83,14 @@ Friend Module Host
         Pump()
     End Sub
 
+    ''' <summary>Moves the real pointer and lets the forms (and the gesture timer) see it.</summary>
+    Public Sub MoveTo(x As Integer, y As Integer)
+        Using p = Process.Start("xdotool", $"mousemove {x} {y}")
+            p.WaitForExit()
+        End Using
+        Pump(150)
+    End Sub
+
     ''' <summary>Marks a context menu as opened on a control, as a right click on it does (Mono's text
     ''' boxes show a menu of their own instead).</summary>
     Public Sub OpenedOn(menu As ContextMenuStrip, c As Control)

@@ -206,14 +206,6 @@ Public Class HotkeyTests
         Assert.Equal({"←"}, mg.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
     End Sub
 
-    ''' <summary>Moves the real pointer and lets the gesture timer see it.</summary>
-    Private Shared Sub MoveTo(x As Integer, y As Integer)
-        Using p = Process.Start("xdotool", $"mousemove {x} {y}")
-            p.WaitForExit()
-        End Using
-        Pump(150)
-    End Sub
-
     <Fact>
     Public Sub GesturesAreRecognisedAndRun()
         Dim f = StartLogged("[ジェスチャー]

@@ -132,7 +132,7 @@ URL2=http://b.example/?q=%s
         Click(f.TSSBrowser.DropDownItems(1), 2)
         f.TSSBrowser.HideDropDown()
         ' the pointer is moved off, so that it selects no item of the next test's toolbar
-        Process.Start("xdotool", "mousemove 1200 780").WaitForExit()
+        MoveTo(1200, 780)
         Assert.Equal({""}, BrowserLog())
         f.ToolStripComboBox1.Text = "b"
         f.ToolStrip1.Items(3).PerformClick()
