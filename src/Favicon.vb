@@ -28,8 +28,9 @@ Public Class Favicon
                     ' throws on an HTTP error status; both send control to the markup scan.
                     Dim srcIcon As New System.Drawing.Bitmap(System.Drawing.Image.FromStream(resSt))
 
-                    ' 画像の加工をしない
-                    System.Drawing.Image.FromStream(resSt, True, True).Save(Path)
+                    ' 画像の加工をしない (the stream is used up by the decode above, so its picture is saved)
+                    srcIcon.Save(Path)
+                    srcIcon.Dispose()
                     Exit Sub
                 End Using
             End Using
@@ -74,6 +75,7 @@ Public Class Favicon
             ' Favicon.icoの大きさが16x16より
             ' 大きい場合はその大きさに変更する
             If Icon.Width > (16 + 1) Then
+                DLFile.Dispose()
                 DLFile = New Bitmap(Icon.Width, Icon.Height)
             End If
 
@@ -81,10 +83,12 @@ Public Class Favicon
             Dim xGraphics As Graphics = Graphics.FromImage(DLFile)
             xGraphics.DrawIcon(Icon, 0, 0)
             xGraphics.Dispose()
+            Icon.Dispose()
         Catch ex As Exception
             ' フォーマットが異なる場合
             ' 読み込む
             SrcIcon.Close()
+            DLFile.Dispose()
             Console.WriteLine(ex.Message)
             HtmlRead()
             Exit Sub
@@ -96,6 +100,7 @@ Public Class Favicon
 
         ' 保存
         DLFile.Save(SavePath)
+        DLFile.Dispose()
 
         Exit Sub
     End Sub
@@ -108,29 +113,30 @@ Public Class Favicon
             ' WebRequestを作成する
             Dim req As System.Net.WebRequest = System.Net.WebRequest.Create(FavURL)
             ' サーバーからの応答を受信するためのWebResponseを取得する
-            Dim res As System.Net.WebResponse = req.GetResponse()
-            ' 応答データを受信するためのStreamを取得する
-            Dim resSt As System.IO.Stream = res.GetResponseStream()
+            Using res As System.Net.WebResponse = req.GetResponse()
+                ' 応答データを受信するためのStreamを取得する
+                Dim resSt As System.IO.Stream = res.GetResponseStream()
 
-            '受信する
-            Dim sr As New System.IO.StreamReader(resSt, enc)
+                '受信する
+                Dim sr As New System.IO.StreamReader(resSt, enc)
 
-            While sr.EndOfStream = False
+                While sr.EndOfStream = False
 
-                ' 1行読み込む
-                Dim tempStr As String = sr.ReadLine
+                    ' 1行読み込む
+                    Dim tempStr As String = sr.ReadLine
 
-                ' Only the first line containing ".ico" is examined; later icon links are ignored.
-                If tempStr Like "*.ico*" Then
-                    GetFavicon2(tempStr)
-                    Exit While
-                End If
+                    ' Only the first line containing ".ico" is examined; later icon links are ignored.
+                    If tempStr Like "*.ico*" Then
+                        GetFavicon2(tempStr)
+                        Exit While
+                    End If
 
-            End While
-            sr.Close()
+                End While
+                sr.Close()
 
-            'すべて閉じる
-            resSt.Close()
+                'すべて閉じる
+                resSt.Close()
+            End Using
         Catch ex As Exception
             Exit Sub
         End Try
@@ -149,8 +155,9 @@ Public Class Favicon
             RegexOptions.IgnoreCase Or RegexOptions.Compiled _
         )
 
-        If mr1.Match(HtmlStr).Groups(1).Value Like "http:*" Then
-            List.Add(mr1.Match(HtmlStr).Groups(1).Value)
+        If mr1.Match(HtmlStr).Groups(1).Value Like "http:*" Or mr1.Match(HtmlStr).Groups(1).Value Like "https:*" Or _
+            mr1.Match(HtmlStr).Groups(1).Value Like "//*" Then
+            List.Add(New Uri(New Uri(FavURL), mr1.Match(HtmlStr).Groups(1).Value).AbsoluteUri)
         Else
             Dim tempg As String = mr1.Match(HtmlStr).Groups(1).Value
             If tempg.IndexOf("/") = 0 Then
@@ -159,7 +166,7 @@ Public Class Favicon
                 tempg = tempg.Remove(0, 1)
             End If
             ' この時点でIndex 0でない
-            For i = 6 To FavURL.Length + 1
+            For i = 6 To FavURL.Length - 1
                 i = FavURL.IndexOf("/", i + 1)
                 If i = -1 Then
                     Exit For
@@ -194,6 +201,7 @@ Public Class Favicon
                 ' Favicon.icoの大きさが16x16より
                 ' 大きい場合はその大きさに変更する
                 If Icon.Width > (16 + 1) Then
+                    DLFile.Dispose()
                     DLFile = New Bitmap(Icon.Width, Icon.Height)
                 End If
 
@@ -201,9 +209,11 @@ Public Class Favicon
                 Dim xGraphics As Graphics = Graphics.FromImage(DLFile)
                 xGraphics.DrawIcon(Icon, 0, 0)
                 xGraphics.Dispose()
+                Icon.Dispose()
             Catch ex As Exception
                 ' この場合はスルー
                 SrcIcon.Close()
+                DLFile.Dispose()
                 Continue For
             End Try
 
@@ -211,6 +221,7 @@ Public Class Favicon
 
             ' 保存
             DLFile.Save(SavePath)
+            DLFile.Dispose()
 
             ' The first candidate that downloads and renders wins; the rest are not tried.
             Exit Sub

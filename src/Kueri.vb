@@ -96,7 +96,9 @@ Public Class kueri
         Dim NewButton As New ToolStripButton
         Dim Stm As New FileStream(ImgPath, FileMode.Open, FileAccess.Read)
         NewButton.Tag = New String() {SiteUrl, ComboBox1.Text}
-        NewButton.Image = Image.FromStream(Stm)
+        Using Img As Image = Image.FromStream(Stm)
+            NewButton.Image = New Bitmap(Img)
+        End Using
         NewButton.Image.Tag = ImgPath
         NewButton.ToolTipText = TextBox2.Text
         Stm.Close()
@@ -164,24 +166,30 @@ Public Class kueri
         'OKが押されたとき
         If ofd.ShowDialog() = DialogResult.OK Then
             'ファイルパスが選択された時の処理
-            '画像をpng変換
-            ImageToPng(ImageMD5, ofd.FileName)
-            ' List index to toolbar index, e.g. row 0 is toolbar item 3.
-            MD5 = MyItems.Index + 3
-            IMADES = New FileStream(ImageMD5, FileMode.Open, FileAccess.Read)
-            MyToolStrip.Items(MD5).Image = Image.FromStream(IMADES)
-            IMADES.Close()
-            MyToolStrip.Items(MD5).Image.Tag = ImageMD5
-            ImageIndex = ImageList1.Images.IndexOfKey(ImageMD5)
-            ImageList1.Images(ImageIndex) = MyToolStrip.Items(MD5).Image
-            ListView1.BeginUpdate()
-            ListView1.EndUpdate()
+            '画像をpng変換 (変換出来なければボタンはそのまま)
+            If ImageToPng(ImageMD5, ofd.FileName) Then
+                ' List index to toolbar index, e.g. row 0 is toolbar item 3.
+                MD5 = MyItems.Index + 3
+                IMADES = New FileStream(ImageMD5, FileMode.Open, FileAccess.Read)
+                Using Img As Image = Image.FromStream(IMADES)
+                    MyToolStrip.Items(MD5).Image = New Bitmap(Img)
+                End Using
+                IMADES.Close()
+                MyToolStrip.Items(MD5).Image.Tag = ImageMD5
+                ImageIndex = ImageList1.Images.IndexOfKey(ImageMD5)
+                ImageList1.Images(ImageIndex) = MyToolStrip.Items(MD5).Image
+                ListView1.BeginUpdate()
+                ListView1.EndUpdate()
+            End If
         End If
         '後片付け
         ofd.Dispose()
     End Sub
 
-    Private Sub ImageToPng(ByVal SavePath As String, ByVal ReadPath As String)
+    ''' <summary>
+    ''' Returns False when the file is neither a picture nor an icon, after saying so.
+    ''' </summary>
+    Private Function ImageToPng(ByVal SavePath As String, ByVal ReadPath As String) As Boolean
         '画像変換処理方式選択
         ' メイン方式
         Try
@@ -195,16 +203,18 @@ Public Class kueri
             Pct.Save(SavePath)
             BaseImage.Dispose()
             Pct.Dispose()
+            Return True
         Catch ex As Exception
             ' This path is reached when the file cannot be loaded as a Bitmap; the file is then
             ' read as an icon.
-            Dim BaseIcon As FileStream = New FileStream(ReadPath, FileMode.Open)
+            Dim BaseIcon As FileStream = New FileStream(ReadPath, FileMode.Open, FileAccess.Read)
             Try
                 Dim BaseImage As Bitmap = New Bitmap(16, 16)
                 Dim Pct As Icon = New Icon(BaseIcon, 16, 16)
                 ' If the icon has no 16x16 image and returns a larger one, the canvas grows to its
                 ' size so DrawIcon does not clip it.
                 If Pct.Width > 17 Then
+                    BaseImage.Dispose()
                     BaseImage = New Bitmap(Pct.Width, Pct.Height)
                 End If
                 Dim GraPH As Graphics = Graphics.FromImage(BaseImage)
@@ -212,11 +222,16 @@ Public Class kueri
                 GraPH.Dispose()
                 BaseIcon.Close()
                 BaseImage.Save(SavePath)
+                BaseImage.Dispose()
+                Pct.Dispose()
+                Return True
             Catch ez As Exception
+                BaseIcon.Close()
                 MsgBox("画像を変換出来ませんでした。" & vbCrLf & "画像形式を変えるか、別の画像を選択して下さい。", MsgBoxStyle.Critical)
+                Return False
             End Try
         End Try
-    End Sub
+    End Function
 
     Private Sub URLの変更_Click(sender As Object, e As EventArgs) Handles URL編集ToolStripMenuItem.Click
         'コンテキストメニューから編集を選んだときの処理
@@ -785,22 +800,22 @@ Public Class kueri
             ' encoded forms, so a URL holding both is still converted.
             If TextBox1.Text.ToLower.Contains("%e4%b8%87%e8%83%bd") Then
                 'コード 万能 URLエンコード UTF-8
-                ERROM = TextBox1.Text.ToLower.Replace("%e4%b8%87%e8%83%bd", "%s")
+                ERROM = Replace(TextBox1.Text, "%e4%b8%87%e8%83%bd", "%s", Compare:=CompareMethod.Text)
                 ComboBox1.Text = "UTF-8"
                 TextBox1.Text = ERROM
             ElseIf TextBox1.Text.Contains("万能") Then
                 'コード 万能 UTF-8
-                ERROM = TextBox1.Text.ToLower.Replace("万能", "%s")
+                ERROM = TextBox1.Text.Replace("万能", "%s")
                 ComboBox1.Text = "UTF-8"
                 TextBox1.Text = ERROM
             ElseIf TextBox1.Text.ToLower.Contains("%cb%fc%c7%bd") Then
                 'コード 万能 EUC-JP
-                ERROM = TextBox1.Text.ToLower.Replace("%cb%fc%c7%bd", "%s")
+                ERROM = Replace(TextBox1.Text, "%cb%fc%c7%bd", "%s", Compare:=CompareMethod.Text)
                 ComboBox1.Text = "EUC-JP"
                 TextBox1.Text = ERROM
             ElseIf TextBox1.Text.ToLower.Contains("%96%9c%94%5c") Then
                 'コード 万能 SHIFT-JIS
-                ERROM = TextBox1.Text.ToLower.Replace("%96%9c%94%5c", "%s")
+                ERROM = Replace(TextBox1.Text, "%96%9c%94%5c", "%s", Compare:=CompareMethod.Text)
                 ComboBox1.Text = "SHIFT-JIS"
                 TextBox1.Text = ERROM
             ElseIf TextBox1.Text.ToLower.Contains("%s") Then

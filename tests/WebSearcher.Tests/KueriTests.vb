@@ -105,7 +105,8 @@ URL3=http://c.example/?q=%s
         Dim added As ToolStripItem
         Using site As New Site(New Dictionary(Of String, Byte()) From {{"/favicon.ico", RedIcon()}})
             added = Add(k, url)
-            Assert.Equal({"/favicon.ico"}, site.Asked.Distinct().ToArray())
+            ' the icon is read once, by the direct request
+            Assert.Equal({"/favicon.ico"}, site.Asked.ToArray())
         End Using
         Dim png = Path.Combine(Dir, "favicon", kueri.StrToMD5(url) & ".png")
         Assert.Equal(png, added.Image.Tag)
@@ -116,6 +117,12 @@ URL3=http://c.example/?q=%s
         Assert.Equal(Color.Red.ToArgb, Pixel(added))
         Assert.Equal({url, "EUC-JP"}, CType(added.Tag, String()))
         Assert.Equal(4, k.ListView1.Items.Count)
+        ' a favicon.ico that is a PNG picture is taken as it is
+        Dim png16 As New MemoryStream
+        Filled(16).Save(png16, Imaging.ImageFormat.Png)
+        Using site As New Site(New Dictionary(Of String, Byte()) From {{"/favicon.ico", png16.ToArray()}})
+            Assert.Equal(Color.Red.ToArgb, Pixel(Add(k, "http://127.0.0.1/png?q=%s")))
+        End Using
 
         ' the new button survives saving and a restart
         f.保存ToolStripMenuItem.PerformClick()
@@ -130,11 +137,16 @@ URL3=http://c.example/?q=%s
         Dim k = Open(f)
         Dim page = Text.Encoding.GetEncoding("EUC-JP").GetBytes("<html><head><title>検索</title>" & vbLf &
             "<link rel=""shortcut icon"" href=""/img/site.ico"">" & vbLf & "<link rel=""icon"" href=""/other.ico""></head></html>")
+        Dim link = Function(href As String) Text.Encoding.ASCII.GetBytes("<link rel=""icon"" href=""" & href & """>")
         Using site As New Site(New Dictionary(Of String, Byte()) From {
-                {"/favicon.ico", Text.Encoding.ASCII.GetBytes("not an icon")}, {"/s/find", page}, {"/img/site.ico", RedIcon()}})
+                {"/favicon.ico", Text.Encoding.ASCII.GetBytes("not an icon")}, {"/s/find", page}, {"/img/site.ico", RedIcon()},
+                {"/dir/", link("img/dir.ico")}, {"/dir/img/dir.ico", RedIcon()}, {"/p/find", link("//127.0.0.1/abs/site.ico")}, {"/abs/site.ico", RedIcon()}})
             Dim added = Add(k, "http://127.0.0.1/s/find?q=%s")
             Assert.Equal(Color.Red.ToArgb, Pixel(added))
             Assert.DoesNotContain("/other.ico", site.Asked)
+            ' a relative link on a page whose address ends with "/", and a link without a scheme
+            Assert.Equal(Color.Red.ToArgb, Pixel(Add(k, "http://127.0.0.1/dir/")))
+            Assert.Equal(Color.Red.ToArgb, Pixel(Add(k, "http://127.0.0.1/p/find?q=%s")))
         End Using
     End Sub
 
@@ -179,10 +191,11 @@ URL3=http://c.example/?q=%s
     Public Sub SemiAutomaticQueryFindsTheKeywordInEachOfItsFourForms()
         Dim f As Form1 = Nothing
         Dim k = Open(f)
-        For Each c In {({"http://x.example/S?q=%E4%B8%87%E8%83%BD&n=1", "http://x.example/s?q=%s&n=1", "UTF-8"}),
-                       ({"http://x.example/s?q=万能", "http://x.example/s?q=%s", "UTF-8"}),
-                       ({"http://x.example/s?q=%CB%FC%C7%BD", "http://x.example/s?q=%s", "EUC-JP"}),
-                       ({"http://x.example/s?q=%96%9C%94%5C", "http://x.example/s?q=%s", "SHIFT-JIS"})}
+        ' only the keyword is replaced: the rest of the address keeps its case
+        For Each c In {({"http://x.example/S?q=%E4%B8%87%E8%83%BD&n=1", "http://x.example/S?q=%s&n=1", "UTF-8"}),
+                       ({"http://x.example/S?Q=万能", "http://x.example/S?Q=%s", "UTF-8"}),
+                       ({"http://x.example/S?q=%CB%FC%C7%BD", "http://x.example/S?q=%s", "EUC-JP"}),
+                       ({"http://x.example/S?q=%96%9C%94%5C", "http://x.example/S?q=%s", "SHIFT-JIS"})}
             k.TextBox1.Text = c(0)
             k.ButtonAuto.PerformClick()
             Assert.Equal({c(1), c(2)}, {k.TextBox1.Text, k.ComboBox1.Text})
