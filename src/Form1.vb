@@ -113,6 +113,7 @@ Public Class Form1
         If UBound(My_PS) > 0 Then
             MessageBox.Show("多重起動は禁止してます。")
             Application.Exit()
+            Exit Sub
         End If
 
         '画像用初期化
@@ -156,7 +157,10 @@ Public Class Form1
             ' Tag(0) is the URL template and Tag(1) the encoding name; Icon_Click, the Enter key
             ' and SettingSave all read this pair.
             R_Button.Tag = New String() {ReadSiteName, ReadEncode}
-            R_Button.Image = Image.FromStream(Stm)
+            ' A copy, because the picture read from the stream needs the stream kept open.
+            Using Img As Image = Image.FromStream(Stm)
+                R_Button.Image = New Bitmap(Img)
+            End Using
             ' The file path is kept on the image so SettingSave can write the icon's name back.
             R_Button.Image.Tag = PathName
             R_Button.ToolTipText = ReadName
@@ -222,10 +226,11 @@ Public Class Form1
 
             '一覧にブラウザを追加
             Dim ReadText As String = Path.GetFileNameWithoutExtension(ReadBrowser)
-            Dim LoadImage As Icon = Icon.ExtractAssociatedIcon(ReadBrowser)
+            ' A browser that is gone keeps its entry, with the blank picture.
+            Dim LoadImage As Image = If(File.Exists(ReadBrowser), Icon.ExtractAssociatedIcon(ReadBrowser).ToBitmap, My.Resources.Blank)
             B_MenuItem.Tag = ReadBrowser
             B_MenuItem.Text = ReadText
-            B_MenuItem.Image = LoadImage.ToBitmap
+            B_MenuItem.Image = LoadImage
             TSSBrowser.DropDownItems.Add(B_MenuItem)
             'マウスダウンイベントセット
             AddHandler B_MenuItem.MouseDown, AddressOf MenuItem_MouseDown
@@ -404,7 +409,7 @@ Public Class Form1
     'ボタンクリック（ToolStripSplitButton）
     Private Sub ToolStripSplitButton1_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripSplitButton1.ButtonClick
         'URLエンコード処理
-        Dim EncodingKeyword As String = Uri.EscapeUriString(ToolStripComboBox1.Text)
+        Dim EncodingKeyword As String = Uri.EscapeDataString(ToolStripComboBox1.Text)
         'リプレイス
         Dim SearchUrl As String = ToolStripSplitButton1.Tag.Replace("%s", EncodingKeyword)    '検索実行
         '使用ブラウザで実行
@@ -989,7 +994,13 @@ Public Class Form1
     Private Sub TSSBrowser_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TSSBrowser.MouseDown
 
         If (MouseButtons And MouseButtons.Middle) = MouseButtons.Middle Then
-            System.Diagnostics.Process.Start(TSSBrowser.Tag)
+            ' 既定ブラウザ is a name, not a program: the shell opens about:blank in the default browser.
+            Try
+                System.Diagnostics.Process.Start(If(TSSBrowser.Tag = "既定ブラウザ", "about:blank", TSSBrowser.Tag))
+            Catch ex As Exception
+                MessageBox.Show(TSSBrowser.ToolTipText & " は場所が変更されたか、キャンセルされた可能性があります。", _
+                                "実行出来ませんでした")
+            End Try
         End If
     End Sub
 
@@ -1012,19 +1023,26 @@ Public Class Form1
                 '起動EXEファイルの取得
                 Dim Key As String = My.Computer.Registry.GetValue( _
                              "HKEY_CLASSES_ROOT\ftp\shell\open\command", "", Nothing)
-                'エンドオブファイルの検知
-                If Key <> Nothing Then
-                    ' The registry value is the command line of the ftp open handler; the text is
-                    ' cut down to the part before its arguments and started directly.
-                    Dim i As Integer = Key.LastIndexOfAny(".exe")
-                    '戻っちゃうのでまた追加で拡張子削ってる@Key
-                    Key = Key.Substring(1, i)
-                    System.Diagnostics.Process.Start(Key)
-                Else
-                    ' With no ftp handler registered, about:blank is started so the shell still
-                    ' opens its default browser.
-                    System.Diagnostics.Process.Start("about:blank")
-                End If
+                Try
+                    'エンドオブファイルの検知
+                    If Key <> Nothing Then
+                        ' The registry value is the command line of the ftp open handler; the text is
+                        ' cut down to the part before its arguments (up to the last letter of ".exe")
+                        ' and started directly.
+                        Dim i As Integer = Key.IndexOf(".exe", StringComparison.OrdinalIgnoreCase) + 3
+                        '戻っちゃうのでまた追加で拡張子削ってる@Key
+                        Key = Key.Substring(1, i)
+                        System.Diagnostics.Process.Start(Key)
+                    Else
+                        ' With no ftp handler registered, about:blank is started so the shell still
+                        ' opens its default browser.
+                        System.Diagnostics.Process.Start("about:blank")
+                    End If
+                Catch ex As Exception
+                    MessageBox.Show(CType(sender, System.Windows.Forms.ToolStripMenuItem).Text & _
+                                    " は場所が変更されたか、キャンセルされた可能性があります。", _
+                                                      "実行出来ませんでした")
+                End Try
 
             Else    '登録ブラウザ
                 Try

@@ -91,11 +91,14 @@ Public Class HotKey
     End Sub
 
     ''' <summary>
-    ''' Releases only the id held in hotkeyID, which is the last one NewHotKey assigned.
+    ''' Releases every id that NewHotKey registered, with its atom.
     ''' </summary>
     Public Sub UnHotKey()
-        UnregisterHotKey(MyBase.Handle, hotkeyID)
-        GlobalDeleteAtom(hotkeyID)
+        For Each Key As String() In HotID
+            UnregisterHotKey(MyBase.Handle, CShort(Key(0)))
+            GlobalDeleteAtom(Key(0))
+        Next
+        HotID.Clear()
     End Sub
 
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)

@@ -368,7 +368,7 @@ f:
             Case Keys.Oemcomma
                 Return "<"
             Case Keys.OemMinus
-                Return "^"
+                Return "-"
             Case Keys.OemPeriod
                 Return ">"
             Case Keys.Oemtilde
@@ -380,7 +380,7 @@ f:
             Case Keys.OemOpenBrackets
                 Return "["
             Case Keys.OemQuotes
-                Return "-"
+                Return "^"
             Case Keys.OemBackslash
                 Return "_"
         End Select
@@ -465,6 +465,8 @@ f:
                 SK = Keys.IMENonconvert
             Case "Attn"
                 SK = CType(245, Keys)
+            Case "Win"
+                SK = Keys.LWin
             Case Else
                 Dim c As New KeysConverter()
                 SK = CType(c.ConvertFromString(KeyName), Keys)

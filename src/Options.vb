@@ -32,8 +32,11 @@ Public Class Options
             ' Amazon pair.
             If TS.Name = "" Then
                 Dim Str As String = TS.Image.Tag
-                ' The image Tag is used as a file path and the bitmap is loaded from that file.
-                ImageList1.Images.Add(New Bitmap(Str))
+                ' The image Tag is used as a file path and the bitmap is loaded from that file. The list
+                ' gets a copy, so the file is not held open.
+                Using Bmp As New Bitmap(Str)
+                    ImageList1.Images.Add(New Bitmap(Bmp))
+                End Using
                 ComboEnter.Items.Add(TS.ToolTipText)
             End If
         Next
@@ -52,7 +55,8 @@ Public Class Options
         Browser = New List(Of String)(Form1.OInfo.Browser)
         Dim ii As Integer
         For Each st As String In Browser
-            Dim ic As Icon = Icon.ExtractAssociatedIcon(st)
+            ' A browser that is gone keeps its entry, with the blank picture.
+            Dim ic As Image = If(File.Exists(st), Icon.ExtractAssociatedIcon(st).ToBitmap, My.Resources.Blank)
             ImageBrowser.Images.Add(ic)
             Dim path1 As String = System.IO.Path.GetFileNameWithoutExtension(st)
             ComboBrowser.Items.Add(path1)
@@ -103,8 +107,8 @@ Public Class Options
                 Dim path1 As String = System.IO.Path.GetFileNameWithoutExtension(ST)
                 .DropDownItems.Add(path1)
                 .DropDownItems(ii).Tag = ST
-                Dim ic As Icon = Icon.ExtractAssociatedIcon(ST)
-                .DropDownItems(ii).Image = ic.ToBitmap
+                Dim ic As Image = If(File.Exists(ST), Icon.ExtractAssociatedIcon(ST).ToBitmap, My.Resources.Blank)
+                .DropDownItems(ii).Image = ic
                 AddHandler .DropDownItems(ii).MouseDown, AddressOf Form1.MenuItem_MouseDown
             Next
 
@@ -178,7 +182,7 @@ Public Class Options
         If e.Index = -1 Then Exit Sub
 
         Dim myBrush As New SolidBrush(ComboEnter.ForeColor)
-        Dim myImage As Bitmap = New Bitmap(16, 16)
+        Dim myImage As Bitmap
         ' Image and item share an index; a mismatch draws the wrong icon or throws.
         myImage = CType(ImageList1.Images(e.Index), Bitmap)
         e.DrawBackground()
@@ -191,6 +195,9 @@ Public Class Options
                 e.Bounds.X + 16, e.Bounds.Y + 2, _
                 e.Bounds.Width, e.Bounds.Height))
         e.DrawFocusRectangle()
+        ' The list hands out a new bitmap each time.
+        myBrush.Dispose()
+        myImage.Dispose()
     End Sub
 
     Private Sub ComboBrowser_DrawItem(ByVal sender As System.Object, _
@@ -199,7 +206,7 @@ Public Class Options
         If e.Index = -1 Then Exit Sub
 
         Dim myBrush As New SolidBrush(ComboBrowser.ForeColor)
-        Dim myImage As Bitmap = New Bitmap(16, 16)
+        Dim myImage As Bitmap
         myImage = CType(ImageBrowser.Images(e.Index), Bitmap)
         e.DrawBackground()
         e.Graphics.DrawImage( _
@@ -211,6 +218,8 @@ Public Class Options
                 e.Bounds.X + 16, e.Bounds.Y + 2, _
                 e.Bounds.Width, e.Bounds.Height))
         e.DrawFocusRectangle()
+        myBrush.Dispose()
+        myImage.Dispose()
     End Sub
 
     Private Sub ButtBrowser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtBrowser.Click

@@ -241,17 +241,16 @@ int CallNextHookEx(int h, int code, intptr_t wparam, intptr_t lparam)
 
 /* ---- input and sound ---- */
 
-void keybd_event(uint8_t vk, uint8_t scan, int64_t flags, int64_t extra)
+void keybd_event(uint8_t vk, uint8_t scan, uint32_t flags, uintptr_t extra)
 {
     (void)extra;
-    trace("keybd_event vk=%d scan=%d flags=%lld", vk, scan, (long long)flags);
+    trace("keybd_event vk=%d scan=%d flags=%u", vk, scan, flags);
 }
 
-void mouse_event(int64_t flags, int64_t dx, int64_t dy, int64_t buttons, int64_t extra)
+void mouse_event(uint32_t flags, int32_t dx, int32_t dy, uint32_t buttons, uintptr_t extra)
 {
     (void)extra;
-    trace("mouse_event flags=%lld dx=%lld dy=%lld buttons=%lld",
-          (long long)flags, (long long)dx, (long long)dy, (long long)buttons);
+    trace("mouse_event flags=%u dx=%d dy=%d buttons=%u", flags, dx, dy, buttons);
 }
 
 int PlaySound(const char *sound, void *module, int flags)

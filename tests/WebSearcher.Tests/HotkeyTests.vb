@@ -60,6 +60,11 @@ Public Class HotkeyTests
         Combo(o, Keys.LControlKey, Keys.LShiftKey, Keys.F)
         Assert.Equal("Ctrl + Shift + F", o.TextFocus.Text)
         Assert.Equal(SystemColors.WindowText, o.TextFocus.ForeColor)
+        ' the minus and caret keys read as the names that a hotkey setting turns back into them
+        Combo(o, Keys.LControlKey, Keys.OemMinus)
+        Assert.Equal("Ctrl + -", o.TextFocus.Text)
+        Combo(o, Keys.LControlKey, Keys.OemQuotes)
+        Assert.Equal("Ctrl + ^", o.TextFocus.Text)
         Key(o, Keys.A)
         Assert.Equal("組合せたキーを押して下さい", o.TextFocus.Text)
         Assert.Equal(Color.SeaGreen, o.TextFocus.ForeColor)
@@ -217,8 +222,12 @@ Public Class HotkeyTests
 一致1=完全
 ジェスチャー2=←
 アクション2=Ctrl + Z
-一致2=部分")
+一致2=部分
+ジェスチャー3=→←→
+アクション3=Win + D
+一致3=完全")
         Dim mg = Forms.MouseGesture
+        Assert.Equal({CInt(Keys.LWin), CInt(Keys.D)}, CType(mg.ListView1.Items(2).SubItems(1).Tag, Integer()))
         ' outside the program's windows the hook is installed
         MoveTo(900, 600)
         Pump(400)

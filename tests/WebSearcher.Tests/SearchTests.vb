@@ -126,8 +126,14 @@ Amazon=3
         ' the default browser needs the shell's association, which this host lacks: the program says so
         f.ToolStripComboBox1.Text = "既定"
         f.ToolStrip1.Items(3).PerformClick()
-        Assert.Equal({"既定ブラウザ は場所が変更されたか、キャンセルされた可能性があります。"}, Messages.ToArray())
         Assert.Equal("既定", f.ToolStripComboBox1.Items(0))
+        ' so does a middle click on the button, or on its entry
+        Click(f.TSSBrowser, 2)
+        f.TSSBrowser.ShowDropDown()
+        Pump()
+        Click(browsers(0), 2)
+        f.TSSBrowser.HideDropDown()
+        Assert.Equal(Enumerable.Repeat("既定ブラウザ は場所が変更されたか、キャンセルされた可能性があります。", 3), Messages)
 
         f.TSSBrowser.ShowDropDown()
         Pump()
@@ -147,10 +153,14 @@ Amazon=3
 
     <Fact>
     Public Sub BrowserWhoseFileIsGoneGivesTheProgramsMessage()
+        ' the toolbar and the options dialog still start, and keep the entry
         Dim gone = Path.Combine(Dir, "gone.sh")
-        File.Copy(Browser, gone, True)
-        Dim f = Host.Start(Ini().Replace(Browser, gone), {"u.png", "e.png", "s.png"})
         File.Delete(gone)
+        Dim f = Host.Start(Ini().Replace(Browser, gone), {"u.png", "e.png", "s.png"})
+        f.オプションToolStripMenuItem.PerformClick()
+        Forms.Options.ButtonOK.PerformClick()
+        Forms.Options.ButtClose.PerformClick()
+        Assert.Equal(gone, f.TSSBrowser.Tag)
         f.ToolStripComboBox1.Text = "y"
         f.ToolStrip1.Items(4).PerformClick()
         f.TSSBrowser.ShowDropDown()
