@@ -129,6 +129,8 @@ Amazon=3
         Assert.Equal("既定", f.ToolStripComboBox1.Items(0))
         ' so does a middle click on the button, or on its entry
         Click(f.TSSBrowser, 2)
+        ' the pointer leaves the button, whose tooltip would otherwise cover the first entry
+        MoveTo(1200, 780)
         f.TSSBrowser.ShowDropDown()
         Pump()
         Click(browsers(0), 2)
