@@ -553,7 +553,7 @@ Public Class Form1
 
     'スリムモード呼び出し
     Private Sub スリムTSMI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles スリムTSMI.Click
-        SlimMethod(CBool(スリムTSMI.Checked))
+        SlimMethod(スリムTSMI.Checked)
     End Sub
 
     Private Sub SlimMethod(ByVal Switch As Boolean)
@@ -579,7 +579,7 @@ Public Class Form1
 
     'スケスケモード設定呼出
     Private Sub スケスケTSMI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles スケスケTSMI.Click
-        SuKeSuKeMethod(CBool(スケスケTSMI.Checked))
+        SuKeSuKeMethod(スケスケTSMI.Checked)
     End Sub
 
     'FC化でメニュー内色がおかしくなるのでチェックした場合は再描画をw
@@ -607,7 +607,7 @@ Public Class Form1
 #Region "スリムモード時幅変更だった物"
 
     Private Sub ToolStrip1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStrip1.Resize
-        If CBool(スリムTSMI.Checked) Then
+        If スリムTSMI.Checked Then
             Me.Width = ToolStrip1.Width + 12
         End If
     End Sub
@@ -704,7 +704,7 @@ Public Class Form1
     '各種ロック * 要位置判定 *
     Private Sub 位置_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 位置ToolStripMenuItem.Click
         'チェックで中止
-        If CBool(位置ToolStripMenuItem.Checked) Then
+        If 位置ToolStripMenuItem.Checked Then
             ' CheckOnClick has already switched Checked by the time Click runs, so a checked item
             ' means dragging is turned off.
             RemoveHandler ToolStrip1.MouseDown, AddressOf FormMove_MouseDown
@@ -718,7 +718,7 @@ Public Class Form1
     '最前面表示
     Private Sub 前面ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 前面ToolStripMenuItem.Click
         ' Checked has already been switched by CheckOnClick, so it is the new state.
-        TopMost = IIf(CBool(前面ToolStripMenuItem.Checked), True, False)
+        TopMost = 前面ToolStripMenuItem.Checked
     End Sub
 
 #End Region
@@ -1180,7 +1180,7 @@ Public Class Form1
         '現在の設定を上書き保存
         PutIni("ジェスチャー", "設定", CStr(MouseGesture.CheckMG.Checked), SettingIni)
         PutIni("ジェスチャー", "方向", CStr(MouseGesture.CheckView.Checked), SettingIni)
-        PutIni("ジェスチャー", "感度", CStr(MouseGesture.NUDGrid.Text), SettingIni)
+        PutIni("ジェスチャー", "感度", MouseGesture.NUDGrid.Text, SettingIni)
 
         'ジェスチャー設定を書き込み
         Dim M_C As Integer
@@ -1200,13 +1200,13 @@ Public Class Form1
         PutIni("キャプチャ", "形式", CapInfo.Exs, SettingIni)
         PutIni("キャプチャ", "場所", CapInfo.Path, SettingIni)
         PutIni("キャプチャ", "効果音", CapInfo.Shutter, SettingIni)
-        PutIni("キャプチャ", "ホット1", CStr(HotInfo.CapFull), SettingIni)
-        PutIni("キャプチャ", "ホット2", CStr(HotInfo.CapActi), SettingIni)
+        PutIni("キャプチャ", "ホット1", HotInfo.CapFull, SettingIni)
+        PutIni("キャプチャ", "ホット2", HotInfo.CapActi, SettingIni)
         System.IO.File.AppendAllText(SettingIni, vbCrLf)
 
-        PutIni("ホット", "フォーカス", CStr(HotInfo.CBFocue), SettingIni)
-        PutIni("ホット", "表示切替", CStr(HotInfo.ToolVie), SettingIni)
-        PutIni("ホット", "ジェスチャー", CStr(HotInfo.GesOnOf), SettingIni)
+        PutIni("ホット", "フォーカス", HotInfo.CBFocue, SettingIni)
+        PutIni("ホット", "表示切替", HotInfo.ToolVie, SettingIni)
+        PutIni("ホット", "ジェスチャー", HotInfo.GesOnOf, SettingIni)
 
     End Sub
 

@@ -270,7 +270,7 @@ Public Class MouseGesture
             Gestflo = 100
         Else
             'マウスジェスチャー方向の計算
-            Gestflo = CDbl(Gax / Gay)
+            Gestflo = Gax / Gay
         End If
 
         ' Gestflo is the x/y ratio. Below 0.58 (about 30 degrees from vertical) counts as up/down,

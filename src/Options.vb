@@ -163,12 +163,12 @@ Public Class Options
     Private Sub NDUWidth_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles NDUWidth.LostFocus
         ' The text can be cleared while Value keeps its old number, so an empty box falls back to
         ' 180.
-        If NDUWidth.Text = "" Then NDUWidth.Value = CDec(180)
+        If NDUWidth.Text = "" Then NDUWidth.Value = 180
     End Sub
 
     Private Sub NUDList_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles NUDList.LostFocus
         ' Same as the width box, with 12 as the fallback.
-        If NUDList.Text = "" Then NUDList.Value = CDec(12)
+        If NUDList.Text = "" Then NUDList.Value = 12
     End Sub
 
 #End Region
@@ -187,7 +187,7 @@ Public Class Options
         myImage = CType(ImageList1.Images(e.Index), Bitmap)
         e.DrawBackground()
         e.Graphics.DrawImage( _
-            CType(myImage, Bitmap), _
+            myImage, _
                 New Rectangle(e.Bounds.X, e.Bounds.Y, _
                               14, 14))
         e.Graphics.DrawString(CStr(ComboEnter.Items(e.Index)), _
@@ -210,7 +210,7 @@ Public Class Options
         myImage = CType(ImageBrowser.Images(e.Index), Bitmap)
         e.DrawBackground()
         e.Graphics.DrawImage( _
-            CType(myImage, Bitmap), _
+            myImage, _
                 New Rectangle(e.Bounds.X, e.Bounds.Y, _
                               14, 14))
         e.Graphics.DrawString(CStr(ComboBrowser.Items(e.Index)), _

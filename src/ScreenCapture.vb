@@ -73,7 +73,7 @@ Public Class ScreenCapture
         Now.Year, Now.Month, Now.Day, Now.Hour, Now.Minute, Now.Second)
 
             ' The date fields are not zero-padded, so month 3 gives "3月", not "03月".
-            Full &= FileName.ToString & cInfo.Exs.ToLower
+            Full &= FileName & cInfo.Exs.ToLower
         Else
             Full &= cInfo.fName
 
