@@ -83,14 +83,12 @@ Public Class Form1
 
     Private Function GetIni(ByVal ApName As String, ByVal KeyName As String, _
     ByVal Defaults As String, ByVal Filename As String) As String
-        Dim sRet As String
         Dim sRetn As String = Space(255)
         GetPrivateProfileString(ApName, KeyName, Defaults, sRetn, Len(sRetn), Filename)
         ' The API writes a null-terminated value into the 255-space buffer, and everything from
         ' the first Chr(0) on is dropped. Values longer than 254 characters come back cut to the
         ' buffer size.
-        sRet = Strings.Left(sRetn, InStr(sRetn, Chr(0)) - 1)
-        Return sRet
+        Return Strings.Left(sRetn, InStr(sRetn, Chr(0)) - 1)
     End Function
     'ApName=セクション，KeyName=キー名，Defaults=見つからない場合の既定値，Filename=Setting.ini格納パス
 
@@ -171,34 +169,31 @@ Public Class Form1
             AddHandler R_Button.Click, AddressOf Icon_Click
 
         Next
-        Dim SettingComboBox As Object = ToolStripComboBox1
         Dim I_SC As Integer
         Dim My_SC As String
 
         '検索ボックス読込
         For I_SC = 0 To 1000
-            Dim My_Button As New ToolStripButton
             My_SC = GetIni("コンボボックス", "履歴" & I_SC, "", SettingIni)
             If My_SC = Nothing Then
                 Exit For
             End If
-            SettingComboBox.Items.Add(My_SC)
+            ToolStripComboBox1.Items.Add(My_SC)
         Next
         For I_SC = 0 To 1000
-            Dim My_Button As New ToolStripButton
             My_SC = GetIni("検索ボックス", "履歴" & I_SC, "", SettingIni)
             If My_SC = Nothing Then
                 Exit For
             End If
-            SettingComboBox.Items.Add(My_SC)
+            ToolStripComboBox1.Items.Add(My_SC)
         Next
 
         'オプション設定
         OInfo.AutoCB = CBool(GetIni("オプション", "自動調整", True, SettingIni))
         OInfo.WidthCB = CInt(GetIni("オプション", "コンボ幅", 130, SettingIni))
-        SettingComboBox.Width = OInfo.WidthCB   'コンボ幅
-        SettingComboBox.MaxDropDownItems = GetIni("オプション", "リスト数", 12, SettingIni)  'リスト数
-        SettingComboBox.Tag = GetIni("オプション", "エンター", 1, SettingIni)      'エンター実行誘導 0=入出力不可
+        ToolStripComboBox1.Width = OInfo.WidthCB   'コンボ幅
+        ToolStripComboBox1.MaxDropDownItems = GetIni("オプション", "リスト数", 12, SettingIni)  'リスト数
+        ToolStripComboBox1.Tag = GetIni("オプション", "エンター", 1, SettingIni)      'エンター実行誘導 0=入出力不可
         NotifyIcon1.Visible = CBool(GetIni("オプション", "トレイ", True, SettingIni)) 'トレイ
         終了ToolStripMenuItem.Tag = GetIni("オプション", "終了", True, SettingIni)
 
@@ -892,18 +887,15 @@ Public Class Form1
 
                 'ウィンドウの位置が１ドット以上なら。場所変更
                 If ToolStripComboBox1.Width > LabelHzyo.Width + 30 Then
-                    ' This expression equals AutoX, so the window goes back to its recorded left
-                    ' position.
-                    Me.Left = ScreenWidth - (ScreenWidth - AutoX)
+                    ' The window goes back to its recorded left position.
+                    Me.Left = AutoX
                 End If
 
                 'コンボボックストレイすよ
                 ToolStripComboBox1.Width = LabelHzyo.Width + 30
             Else
                 If AutoFlag = False Then
-                    Dim ScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
-
-                    Me.Left = ScreenWidth - (ScreenWidth - AutoX)
+                    Me.Left = AutoX
                 End If
                 AutoFlag = True
                 ToolStripComboBox1.Width = OInfo.WidthCB
@@ -929,7 +921,7 @@ Public Class Form1
 
                 'ウィンドウの位置が１ドット以上なら。場所変更
                 If ToolStripComboBox1.Width > LabelHzyo.Width + 30 Then
-                    Me.Left = ScreenWidth - (ScreenWidth - AutoX)
+                    Me.Left = AutoX
                 End If
 
                 '幅を両方プラス、フォームが外れないように適度に（幅には何故か１足りない）
@@ -940,8 +932,7 @@ Public Class Form1
 
             Else
                 If AutoFlag = False Then
-                    Dim ScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
-                    Me.Left = ScreenWidth - (ScreenWidth - AutoX)
+                    Me.Left = AutoX
                     Me.Width = MyWidth
                 End If
                 AutoFlag = True
@@ -1083,7 +1074,6 @@ Public Class Form1
 #Region "保存"
 
     Private Sub SettingSave()
-        Dim SettingComboBox As Object = ToolStripComboBox1
         Dim SettingIni As String
         SettingIni = Application.StartupPath + "\Setting.ini"
         '既存の設定を上書き
@@ -1116,8 +1106,8 @@ Public Class Form1
         Dim CB_Count As Object
         ' History is written from index 0, newest first, and stops after index 500, so at most 501
         ' entries are kept.
-        For CB_Count = 0 To SettingComboBox.Items.Count - 1
-            Dim WriteResult As String = SettingComboBox.Items(CB_Count).ToString
+        For CB_Count = 0 To ToolStripComboBox1.Items.Count - 1
+            Dim WriteResult As String = ToolStripComboBox1.Items(CB_Count).ToString
             PutIni("検索ボックス", "履歴" & CB_Count, WriteResult, SettingIni)
             If CB_Count = 500 Then Exit For
         Next
@@ -1127,7 +1117,7 @@ Public Class Form1
         'オプション保存
         PutIni("オプション", "自動調整", CStr(OInfo.AutoCB), SettingIni)
         PutIni("オプション", "コンボ幅", CStr(OInfo.WidthCB), SettingIni)
-        PutIni("オプション", "リスト数", CStr(SettingComboBox.MaxDropDownItems), SettingIni)
+        PutIni("オプション", "リスト数", CStr(ToolStripComboBox1.MaxDropDownItems), SettingIni)
         PutIni("オプション", "エンター", CStr(ToolStripComboBox1.Tag), SettingIni)
         PutIni("オプション", "トレイ", CStr(NotifyIcon1.Visible), SettingIni)
         PutIni("オプション", "終了", CStr(終了ToolStripMenuItem.Tag), SettingIni)

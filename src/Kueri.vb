@@ -144,13 +144,11 @@ Public Class kueri
     Private Sub アイコンToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles アイコンToolStripMenuItem.Click
         'コンテキストメニューからアイコンの変更が押されたときの処理
         Dim MyItems As ListViewItem
-        Dim MyToolStrip As Object
         Dim ImageMD5 As String
         Dim MD5 As Integer
         Dim ImageIndex As Integer
         Dim IMADES As FileStream
         MyItems = ListView1.SelectedItems(0)
-        MyToolStrip = Form1.ToolStrip1
         ' The image key doubles as the file name. The converted PNG is written to and read back
         ' from that path, relative to the current directory.
         ImageMD5 = MyItems.ImageKey
@@ -172,12 +170,12 @@ Public Class kueri
                 MD5 = MyItems.Index + 3
                 IMADES = New FileStream(ImageMD5, FileMode.Open, FileAccess.Read)
                 Using Img As Image = Image.FromStream(IMADES)
-                    MyToolStrip.Items(MD5).Image = New Bitmap(Img)
+                    Form1.ToolStrip1.Items(MD5).Image = New Bitmap(Img)
                 End Using
                 IMADES.Close()
-                MyToolStrip.Items(MD5).Image.Tag = ImageMD5
+                Form1.ToolStrip1.Items(MD5).Image.Tag = ImageMD5
                 ImageIndex = ImageList1.Images.IndexOfKey(ImageMD5)
-                ImageList1.Images(ImageIndex) = MyToolStrip.Items(MD5).Image
+                ImageList1.Images(ImageIndex) = Form1.ToolStrip1.Items(MD5).Image
                 ListView1.BeginUpdate()
                 ListView1.EndUpdate()
             End If

@@ -110,10 +110,7 @@ Public Class Methods
         kbhs = DirectCast(Marshal.PtrToStructure(lParam, kbhs.GetType()), _
             KeyboardLLHookStruct)
 
-        Dim KeyS As String = _
-            ( _
-                New KeysConverter()).ConvertToInvariantString( _
-                kbhs.vkCode)
+        Dim KeyS As String
         ' If none of these boxes is focused, TextC keeps the box chosen on an earlier call.
         If ScreenCapture.TextFull.Focused = True Then
             TextC = ScreenCapture.TextFull
@@ -249,10 +246,7 @@ Public Class Methods
         kbhs = DirectCast(Marshal.PtrToStructure(lParam, kbhs.GetType()), _
             KeyboardLLHookStruct)
 
-        Dim KeyS As String = _
-            ( _
-                New KeysConverter()).ConvertToInvariantString( _
-                kbhs.vkCode)
+        Dim KeyS As String
         TextC = MouseGesture.TextKey
         KeyS = KeyCodeTo(kbhs.vkCode)
         Select Case kbhs.vkCode
@@ -291,8 +285,7 @@ Public Class Methods
         Else
             ' Without CheckPlus, the box shows all held keys. Here Ctrl appears as its KeyCodeTo
             ' name, for example "LControlKey + A".
-            Dim s As Object = String.Join(" + ", CType(KeysAL.ToArray(GetType(String)), String()))
-            TextC.Text = s
+            TextC.Text = String.Join(" + ", CType(KeysAL.ToArray(GetType(String)), String()))
         End If
 
         Return 1
@@ -355,8 +348,7 @@ f:
         Return True
     End Function
     Public Shared Function KeyCodeTo(ByVal KeyC As Keys) As String
-        Dim KC = KeyC
-        Select Case KC
+        Select Case KeyC
             Case Keys.Enter
                 Return "Enter"
             Case Keys.OemSemicolon
@@ -384,7 +376,7 @@ f:
             Case Keys.OemBackslash
                 Return "_"
         End Select
-        Return KC.ToString
+        Return KeyC.ToString
     End Function
     ''' <summary>
     ''' This turns a typed character into a Keys member name that KeysConverter can parse. Unlisted

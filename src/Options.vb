@@ -17,8 +17,7 @@ Public Class Options
         CheckTray.Checked = Form1.NotifyIcon1.Visible
 
         'スタートアップと実態があればtrue
-        Dim start As Environment.SpecialFolder = Environment.SpecialFolder.Startup
-        Dim path As String = Environment.GetFolderPath(start)
+        Dim path As String = Environment.GetFolderPath(Environment.SpecialFolder.Startup)
         Dim strFilePath As String = path & "\" & "Web Searcher.lnk"
         ' The checkbox reflects whether the shortcut file exists now, not a stored setting.
         CheckStart.Checked = File.Exists(strFilePath)
@@ -131,8 +130,7 @@ Public Class Options
 
     Private Sub StartUpAddDel()
         'スタートアップの項目を作成、もしくはある場合は削除
-        Dim start As Environment.SpecialFolder = Environment.SpecialFolder.Startup
-        Dim path As String = Environment.GetFolderPath(start)
+        Dim path As String = Environment.GetFolderPath(Environment.SpecialFolder.Startup)
         Dim strFilePath As String = path & "\" & "Web Searcher.lnk"
 
         ' A shortcut is created only when missing and deleted only when present; otherwise nothing
