@@ -14,11 +14,11 @@ Public Class kueri
     ''' </summary>
     Dim MyItem As ListViewItem '編集用のカーソルがあるExの情報を格納
     ''' <summary>
-    ''' True only while the mouse is over BUp (Check1) or BDown (Check2). ListView1_LostFocus reads
-    ''' them.
+    ''' True only while the mouse is over BUp (MouseOnUp) or BDown (MouseOnDown). ListView1_LostFocus
+    ''' reads them.
     ''' </summary>
-    Public Check1 As Boolean
-    Public Check2 As Boolean
+    Public MouseOnUp As Boolean
+    Public MouseOnDown As Boolean
 
     Public Sub New()
         InitializeComponent()
@@ -45,21 +45,21 @@ Public Class kueri
     ''' </summary>
     Public Overridable Sub ListViewLord()
         ' 現在ある検索クリエの一覧を表示する処理
-        Dim SORT() As String
-        Dim STR As String
+        Dim Row() As String
+        Dim ImgKey As String
 
         For Each XData As ToolStripItem In Form1.ToolStrip1.Items
             '画面に検索クリエのボタンがあるか調査、あったら下の処理を実行
             If XData.Name = "" Then
                 'アイテムの名前が空なら検索クリエとみなす
-                SORT = New String() {XData.Tag(0), XData.ToolTipText, XData.Tag(1)}
-                'SORT()にTAGの内容とツールチップの内容と、エンコードのTAGを格納する
-                STR = XData.Image.Tag
-                'STRにXDATAの画像にセットされたタグを格納（MD5の値）
-                ImageList1.Images.Add(STR, XData.Image)
+                Row = New String() {XData.Tag(0), XData.ToolTipText, XData.Tag(1)}
+                'Row()にTAGの内容とツールチップの内容と、エンコードのTAGを格納する
+                ImgKey = XData.Image.Tag
+                'ImgKeyにXDATAの画像にセットされたタグを格納（MD5の値）
+                ImageList1.Images.Add(ImgKey, XData.Image)
                 'ImageList1にMD5と画像のセットを追加する
-                ListView1.Items.Add(New ListViewItem(SORT, STR))
-                'ListView1の項目にSORTの記録と、MD5を画像のリストのキーにして追加する
+                ListView1.Items.Add(New ListViewItem(Row, ImgKey))
+                'ListView1の項目にRowの記録と、MD5を画像のリストのキーにして追加する
             End If
         Next
     End Sub
@@ -145,9 +145,9 @@ Public Class kueri
         'コンテキストメニューからアイコンの変更が押されたときの処理
         Dim MyItems As ListViewItem
         Dim ImageMD5 As String
-        Dim MD5 As Integer
+        Dim ToolIndex As Integer
         Dim ImageIndex As Integer
-        Dim IMADES As FileStream
+        Dim IconStream As FileStream
         MyItems = ListView1.SelectedItems(0)
         ' The image key doubles as the file name. The converted PNG is written to and read back
         ' from that path, relative to the current directory.
@@ -167,15 +167,15 @@ Public Class kueri
             '画像をpng変換 (変換出来なければボタンはそのまま)
             If ImageToPng(ImageMD5, ofd.FileName) Then
                 ' List index to toolbar index, e.g. row 0 is toolbar item 3.
-                MD5 = MyItems.Index + 3
-                IMADES = New FileStream(ImageMD5, FileMode.Open, FileAccess.Read)
-                Using Img As Image = Image.FromStream(IMADES)
-                    Form1.ToolStrip1.Items(MD5).Image = New Bitmap(Img)
+                ToolIndex = MyItems.Index + 3
+                IconStream = New FileStream(ImageMD5, FileMode.Open, FileAccess.Read)
+                Using Img As Image = Image.FromStream(IconStream)
+                    Form1.ToolStrip1.Items(ToolIndex).Image = New Bitmap(Img)
                 End Using
-                IMADES.Close()
-                Form1.ToolStrip1.Items(MD5).Image.Tag = ImageMD5
+                IconStream.Close()
+                Form1.ToolStrip1.Items(ToolIndex).Image.Tag = ImageMD5
                 ImageIndex = ImageList1.Images.IndexOfKey(ImageMD5)
-                ImageList1.Images(ImageIndex) = Form1.ToolStrip1.Items(MD5).Image
+                ImageList1.Images(ImageIndex) = Form1.ToolStrip1.Items(ToolIndex).Image
                 ListView1.BeginUpdate()
                 ListView1.EndUpdate()
             End If
@@ -383,25 +383,25 @@ Public Class kueri
 
 #Region "検索クリエの位置移動"
     ''' <summary>
-    ''' Rows are moved top-down. BUp is disabled whenever row 0 is selected, so TOP - 1 never goes
-    ''' below 0 here.
+    ''' Rows are moved top-down. BUp is disabled whenever row 0 is selected, so RowIndex - 1 never
+    ''' goes below 0 here.
     ''' </summary>
     Private Sub BUp_Click(sender As Object, e As EventArgs) Handles BUp.Click
-        Dim TOP As Integer
-        Dim HEN As Object
+        Dim RowIndex As Integer
+        Dim MovedItem As Object
         Dim Old As ToolStripItem
         For Each MyItem As ListViewItem In ListView1.SelectedItems
-            TOP = MyItem.Index
-            Old = Form1.ToolStrip1.Items(TOP + 3)  '検索クリエの位置を変更するためtoppanelの項目を取得
-            ' Moves the item one slot left, to TOP + 2, which equals (TOP - 1) + 3, the toolbar
-            ' index of the row's new list position.
-            Form1.ToolStrip1.Items.Insert(TOP + 2, Old)    'toppanelを上に書き換え
+            RowIndex = MyItem.Index
+            Old = Form1.ToolStrip1.Items(RowIndex + 3)  '検索クリエの位置を変更するためtoppanelの項目を取得
+            ' Moves the item one slot left, to RowIndex + 2, which equals (RowIndex - 1) + 3, the
+            ' toolbar index of the row's new list position.
+            Form1.ToolStrip1.Items.Insert(RowIndex + 2, Old)    'toppanelを上に書き換え
             ' A ListViewItem can belong to one list only, so a clone is inserted and the original
             ' removed. The clone gets the selection.
-            HEN = MyItem.Clone    'ListView1の情報を複製
+            MovedItem = MyItem.Clone    'ListView1の情報を複製
             MyItem.Remove() '被った下の情報を削除
-            ListView1.Items.Insert(TOP - 1, HEN)  'ListView1を移動させる情報で上書き
-            ListView1.Items(TOP - 1).Selected = True    'フォーカスを移動先にする
+            ListView1.Items.Insert(RowIndex - 1, MovedItem)  'ListView1を移動させる情報で上書き
+            ListView1.Items(RowIndex - 1).Selected = True    'フォーカスを移動先にする
         Next
         ListView1.Select()
     End Sub
@@ -412,22 +412,22 @@ Public Class kueri
     ''' </summary>
     Private Sub BDown_Click(sender As Object, e As EventArgs) Handles BDown.Click
         Dim Lists As New Generic.List(Of ListViewItem)
-        Dim TOP As Integer
-        Dim HEN As Object
+        Dim RowIndex As Integer
+        Dim MovedItem As Object
         Dim Old As ToolStripItem
         For Each MyItem As ListViewItem In ListView1.SelectedItems
             Lists.Insert(0, MyItem)
         Next
         For Each MyItem As ListViewItem In Lists
-            TOP = MyItem.Index
-            Old = Form1.ToolStrip1.Items(TOP + 3)   '検索クリエの位置を変更するためtoppanelの項目を取得
-            ' Inserting at TOP + 4 places the item at (TOP + 1) + 3, the toolbar index of the
-            ' row's new list position.
-            Form1.ToolStrip1.Items.Insert(TOP + 4, Old)    'toppanelを下に書き換え
-            HEN = MyItem.Clone    'ListView1の情報を複製
+            RowIndex = MyItem.Index
+            Old = Form1.ToolStrip1.Items(RowIndex + 3)   '検索クリエの位置を変更するためtoppanelの項目を取得
+            ' Inserting at RowIndex + 4 places the item at (RowIndex + 1) + 3, the toolbar index of
+            ' the row's new list position.
+            Form1.ToolStrip1.Items.Insert(RowIndex + 4, Old)    'toppanelを下に書き換え
+            MovedItem = MyItem.Clone    'ListView1の情報を複製
             MyItem.Remove() '被った上の情報を削除
-            ListView1.Items.Insert(TOP + 1, HEN)  'ListView1を移動させる情報で下書き
-            ListView1.Items(TOP + 1).Selected = True    'フォーカスを移動先にする
+            ListView1.Items.Insert(RowIndex + 1, MovedItem)  'ListView1を移動させる情報で下書き
+            ListView1.Items(RowIndex + 1).Selected = True    'フォーカスを移動先にする
         Next
         ListView1.Select()
     End Sub
@@ -448,9 +448,9 @@ Public Class kueri
             BUp.Enabled = False
             Console.WriteLine(ex.Message)
         End Try
-        Dim XY As Integer = ListView1.Items.Count - 1
+        Dim LastIndex As Integer = ListView1.Items.Count - 1
         Try
-            If ListView1.Items(XY).Selected Then
+            If ListView1.Items(LastIndex).Selected Then
                 BDown.Enabled = False
             Else
                 BDown.Enabled = True
@@ -465,31 +465,31 @@ Public Class kueri
     ''' button. Leaving it enabled lets its Click still fire.
     ''' </summary>
     Private Sub ListView1_LostFocus(sender As Object, e As EventArgs) Handles ListView1.LostFocus
-        If Not Check1 Then
+        If Not MouseOnUp Then
             BUp.Enabled = False
         End If
-        If Not Check2 Then
+        If Not MouseOnDown Then
             BDown.Enabled = False
         End If
     End Sub
 
     Private Sub UpB_MouseEnter(sender As Object, e As EventArgs) Handles BUp.MouseEnter
-        Check1 = True
+        MouseOnUp = True
     End Sub
     Private Sub UpB_MouseLeave(sender As Object, e As EventArgs) Handles BUp.MouseLeave
-        Check1 = False
+        MouseOnUp = False
     End Sub
     Private Sub DownB_MouseEnter(sender As Object, e As EventArgs) Handles BDown.MouseEnter
-        Check2 = True
+        MouseOnDown = True
     End Sub
     Private Sub DownB_MouseLeave(sender As Object, e As EventArgs) Handles BDown.MouseLeave
-        Check2 = False
+        MouseOnDown = False
     End Sub
 #End Region
 
 #Region "検索ボタン一覧処理"
     Private Sub BSide_Click(sender As Object, e As EventArgs) Handles BSide.Click
-        Dim WidthXY As Integer
+        Dim SideWidth As Integer
         ' The built-in site list is filled once, on first open.
         If ListView2.Items.Count = 0 Then
             Itiran()
@@ -497,18 +497,18 @@ Public Class kueri
         If ListView2.Width = 0 Then
             ListView2.Margin = New Padding(3, 5, 6, 7)
             ListView2.Width = 160
-            WidthXY = 167
+            SideWidth = 167
             ' The form is widened only in the Normal window state. Otherwise the side list takes
             ' its width from the percent-sized left column.
             If Me.WindowState = FormWindowState.Normal Then
-                Me.Width = Me.Width + WidthXY
+                Me.Width = Me.Width + SideWidth
             End If
         Else
             ListView2.Margin = New Padding(0, 0, 0, 0)
             ListView2.Width = 0
-            WidthXY = 167
+            SideWidth = 167
             If Me.WindowState = FormWindowState.Normal Then
-                Me.Width = Me.Width - WidthXY
+                Me.Width = Me.Width - SideWidth
             End If
         End If
         GC.Collect()
@@ -781,41 +781,41 @@ Public Class kueri
         siteencode.Add("UTF-8")
         siteimg.add("slashdot.png")
         Dim I As Integer = 0
-        Dim SORT As ListViewItem
+        Dim Row As ListViewItem
         For I = 0 To sitename.Count - 1
-            SORT = New ListViewItem
-            SORT.Text = sitename.Item(I)
-            SORT.Tag = New String() {siteurl.Item(I), siteencode.Item(I)}
-            SORT.ImageKey = siteimg.Item(I)
-            ListView2.Items.Add(SORT)
+            Row = New ListViewItem
+            Row.Text = sitename.Item(I)
+            Row.Tag = New String() {siteurl.Item(I), siteencode.Item(I)}
+            Row.ImageKey = siteimg.Item(I)
+            ListView2.Items.Add(Row)
         Next I
     End Sub
 
     Private Sub ButtonAuto_Click(sender As Object, e As EventArgs) Handles ButtonAuto.Click
         If TextBox1.Text Like "http://?*" Then
-            Dim ERROM As String = String.Empty
+            Dim QueryUrl As String = String.Empty
             ' Checks run in this order and the first match wins. The %s check comes after the
             ' encoded forms, so a URL holding both is still converted.
             If TextBox1.Text.ToLower.Contains("%e4%b8%87%e8%83%bd") Then
                 'コード 万能 URLエンコード UTF-8
-                ERROM = Replace(TextBox1.Text, "%e4%b8%87%e8%83%bd", "%s", Compare:=CompareMethod.Text)
+                QueryUrl = Replace(TextBox1.Text, "%e4%b8%87%e8%83%bd", "%s", Compare:=CompareMethod.Text)
                 ComboBox1.Text = "UTF-8"
-                TextBox1.Text = ERROM
+                TextBox1.Text = QueryUrl
             ElseIf TextBox1.Text.Contains("万能") Then
                 'コード 万能 UTF-8
-                ERROM = TextBox1.Text.Replace("万能", "%s")
+                QueryUrl = TextBox1.Text.Replace("万能", "%s")
                 ComboBox1.Text = "UTF-8"
-                TextBox1.Text = ERROM
+                TextBox1.Text = QueryUrl
             ElseIf TextBox1.Text.ToLower.Contains("%cb%fc%c7%bd") Then
                 'コード 万能 EUC-JP
-                ERROM = Replace(TextBox1.Text, "%cb%fc%c7%bd", "%s", Compare:=CompareMethod.Text)
+                QueryUrl = Replace(TextBox1.Text, "%cb%fc%c7%bd", "%s", Compare:=CompareMethod.Text)
                 ComboBox1.Text = "EUC-JP"
-                TextBox1.Text = ERROM
+                TextBox1.Text = QueryUrl
             ElseIf TextBox1.Text.ToLower.Contains("%96%9c%94%5c") Then
                 'コード 万能 SHIFT-JIS
-                ERROM = Replace(TextBox1.Text, "%96%9c%94%5c", "%s", Compare:=CompareMethod.Text)
+                QueryUrl = Replace(TextBox1.Text, "%96%9c%94%5c", "%s", Compare:=CompareMethod.Text)
                 ComboBox1.Text = "SHIFT-JIS"
-                TextBox1.Text = ERROM
+                TextBox1.Text = QueryUrl
             ElseIf TextBox1.Text.ToLower.Contains("%s") Then
                 MsgBox("既に検索クエリである可能性があります。")
             Else
