@@ -25,7 +25,7 @@ Public Class Form1
     ''' Hotkey texts as stored in the INI, such as "PrintScreen" or "None".
     ''' </summary>
     Structure HotKeyInfo
-        Dim CapFull, CapActi, CBFocue, ToolVie, GesOnOf As String
+        Dim CapFull, CapActi, CBFocus, ToolVie, GesOnOf As String
     End Structure
 
     Structure OptionInfo
@@ -326,7 +326,7 @@ Public Class Form1
         HotInfo.CapActi = GetIni("キャプチャ", "ホット2", "Alt + PrintScreen", SettingIni)
 
         'ホットキー設定
-        HotInfo.CBFocue = GetIni("ホット", "フォーカス", "Ctrl + Shift + F", SettingIni)
+        HotInfo.CBFocus = GetIni("ホット", "フォーカス", "Ctrl + Shift + F", SettingIni)
         HotInfo.ToolVie = GetIni("ホット", "表示切替", "None", SettingIni)
         HotInfo.GesOnOf = GetIni("ホット", "ジェスチャー", "None", SettingIni)
         ' The hotkey strings, such as "Ctrl + Shift + F" or "None", are handed over as loaded from
@@ -742,11 +742,11 @@ Public Class Form1
     'およみ メニュー
     Private Sub お読みToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles お読みToolStripMenuItem.Click
         Dim DirPath As String = Application.StartupPath
-        Dim PDF As String = Path.Combine(DirPath, "ReadMe.txt")
-        If File.Exists(PDF) Then
+        Dim ReadMePath As String = Path.Combine(DirPath, "ReadMe.txt")
+        If File.Exists(ReadMePath) Then
             ' Opening it needs a program associated with .txt files, which a host may lack.
             Try
-                System.Diagnostics.Process.Start(PDF)
+                System.Diagnostics.Process.Start(ReadMePath)
             Catch ex As Exception
                 MessageBox.Show("ReadMe を開けませんでした。", "実行出来ませんでした")
             End Try
@@ -964,7 +964,7 @@ Public Class Form1
 #End Region
 
 
-#Region "NotorfyIcon"
+#Region "NotifyIcon"
 
     Private Sub NotifyIcon1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NotifyIcon1.DoubleClick
         Me.Visible = Not Me.Visible
@@ -1039,9 +1039,9 @@ Public Class Form1
                 Try
                     System.Diagnostics.Process.Start(BrowserPath)
                 Catch ex As Exception
-                    Dim Replace As String = CType(sender, System.Windows.Forms.ToolStripMenuItem).Text
+                    Dim BrowserName As String = CType(sender, System.Windows.Forms.ToolStripMenuItem).Text
 
-                    MessageBox.Show(Replace & _
+                    MessageBox.Show(BrowserName & _
                                     " は場所が変更されたか、キャンセルされた可能性があります。", _
                                                       "実行出来ませんでした")
                 End Try
@@ -1194,7 +1194,7 @@ Public Class Form1
         PutIni("キャプチャ", "ホット2", HotInfo.CapActi, SettingIni)
         System.IO.File.AppendAllText(SettingIni, vbCrLf)
 
-        PutIni("ホット", "フォーカス", HotInfo.CBFocue, SettingIni)
+        PutIni("ホット", "フォーカス", HotInfo.CBFocus, SettingIni)
         PutIni("ホット", "表示切替", HotInfo.ToolVie, SettingIni)
         PutIni("ホット", "ジェスチャー", HotInfo.GesOnOf, SettingIni)
 

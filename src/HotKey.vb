@@ -26,7 +26,7 @@ Public Class HotKey
     ''' Replaces every shortcut from earlier calls, so it can be run again whenever the settings
     ''' change. Each setting string is paired with the action name that WndProc dispatches on.
     ''' </summary>
-    Public Overridable Sub NewHotKey(ByVal KeyName As Form1.HotKeyInfo)
+    Public Overridable Sub NewHotKey(ByVal HotInfo As Form1.HotKeyInfo)
         Dim modifiers As Integer
         For Each Key As String() In HotID
             UnregisterHotKey(MyBase.Handle, CShort(Key(0)))
@@ -34,11 +34,11 @@ Public Class HotKey
         Next
         HotID.Clear()
         Dim ModList As New ArrayList
-        ModList.Add(New String() {KeyName.CapFull, "CapFull"})
-        ModList.Add(New String() {KeyName.CapActi, "CapActi"})
-        ModList.Add(New String() {KeyName.CBFocue, "CBFocus"})
-        ModList.Add(New String() {KeyName.ToolVie, "ToolVie"})
-        ModList.Add(New String() {KeyName.GesOnOf, "GesOnOf"})
+        ModList.Add(New String() {HotInfo.CapFull, "CapFull"})
+        ModList.Add(New String() {HotInfo.CapActi, "CapActi"})
+        ModList.Add(New String() {HotInfo.CBFocus, "CBFocus"})
+        ModList.Add(New String() {HotInfo.ToolVie, "ToolVie"})
+        ModList.Add(New String() {HotInfo.GesOnOf, "GesOnOf"})
         For Each ModKey As String() In ModList
             modifiers = 0
             Dim keyName2 As Keys = Nothing

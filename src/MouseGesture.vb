@@ -417,18 +417,18 @@ Public Class MouseGesture
     ''' Integer through Methods.
     ''' </summary>
     Public Function TagCreate(Str As String) As Integer()
-        Dim uniCup As New ArrayList
+        Dim VKList As New ArrayList
         Dim StrWRS As String = Str.Replace(" + ", "+")
 
         For Each [single] As String In StrWRS.Split("+"c)
             '登録キー処理
             Dim StrX As String = Methods.StrKeyReN([single])
             Dim vk As Integer = Methods.StrKeyToVK(StrX)
-            uniCup.Add(vk)
+            VKList.Add(vk)
         Next
 
         'キー入力を配列で返す
-        Return DirectCast(uniCup.ToArray(GetType(Integer)), Integer())
+        Return DirectCast(VKList.ToArray(GetType(Integer)), Integer())
     End Function
 
 #End Region

@@ -269,7 +269,7 @@ Public Class Options
     Private Sub HotKey_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles MyBase.Load
 
-        TextFocus.Text = Form1.HotInfo.CBFocue
+        TextFocus.Text = Form1.HotInfo.CBFocus
         TextView.Text = Form1.HotInfo.ToolVie
         TextGes.Text = Form1.HotInfo.GesOnOf
 
@@ -330,11 +330,11 @@ Public Class Options
     Private Sub ButtHotOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles ButtHotOK.Click
 
-        Form1.HotInfo.CBFocue = TextFocus.Text
+        Form1.HotInfo.CBFocus = TextFocus.Text
         Form1.HotInfo.ToolVie = TextView.Text
         Form1.HotInfo.GesOnOf = TextGes.Text
         'テキストから直に隠し文字を入れた場合の元
-        If TextFocus.ForeColor = Color.SeaGreen Then Form1.HotInfo.CBFocue = "None"
+        If TextFocus.ForeColor = Color.SeaGreen Then Form1.HotInfo.CBFocus = "None"
         If TextView.ForeColor = Color.SeaGreen Then Form1.HotInfo.ToolVie = "None"
         If TextGes.ForeColor = Color.SeaGreen Then Form1.HotInfo.GesOnOf = "None"
         ' Hotkeys are registered only here; ButtonOK_Click does not touch them.

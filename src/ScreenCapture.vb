@@ -48,7 +48,7 @@ Public Class ScreenCapture
     End Sub
 
     'スクリーンキャプチャを.Form1側の処理として作成
-    Public Sub ScreenCap(ByVal cInfo As Form1.CaptureInfo, ByVal ForA As Boolean)
+    Public Sub ScreenCap(ByVal cInfo As Form1.CaptureInfo, ByVal FullScreen As Boolean)
         '前回の実行から100ミリ秒以内に再度実行するのは避ける
         Dim NowTime As Long = Environment.TickCount
         ' Calls starting within 100 ms of the previous call's finish are ignored. EndTime is set
@@ -88,9 +88,9 @@ Public Class ScreenCapture
         End If
 #End Region
 
-        ' ForA True sends Ctrl+PrintScreen for the full screen; False sends Alt+PrintScreen for
-        ' the active window. DoEvents lets the clipboard receive the image before it is read.
-        SendKeys.SendWait(IIf(ForA = True, "^{PRTSC}", "%{PRTSC}"))
+        ' FullScreen True sends Ctrl+PrintScreen for the full screen; False sends Alt+PrintScreen
+        ' for the active window. DoEvents lets the clipboard receive the image before it is read.
+        SendKeys.SendWait(IIf(FullScreen = True, "^{PRTSC}", "%{PRTSC}"))
         System.Windows.Forms.Application.DoEvents()
 
         Try

@@ -217,7 +217,7 @@ URL2=http://b.example/?q=%s
         Assert.Equal({CInt(Keys.LControlKey), CInt(Keys.A)}, CType(row.SubItems(1).Tag, Integer()))
         Assert.Equal({"False", "shot", ".JPG"}, {CStr(g.CapInfo.Mode), g.CapInfo.fName, g.CapInfo.Exs})
         Assert.Equal({"Ctrl + F11", "Alt + PrintScreen", "Ctrl + Shift + F", "None", "Alt + G"},
-                     {g.HotInfo.CapFull, g.HotInfo.CapActi, g.HotInfo.CBFocue, g.HotInfo.ToolVie, g.HotInfo.GesOnOf})
+                     {g.HotInfo.CapFull, g.HotInfo.CapActi, g.HotInfo.CBFocus, g.HotInfo.ToolVie, g.HotInfo.GesOnOf})
 
         ' slim and see-through modes
         g.スリムTSMI.PerformClick()
