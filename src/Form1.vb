@@ -858,7 +858,7 @@ Public Class Form1
     'ビープ音とめろてー
     Private Sub ToolStripComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
     Handles ToolStripComboBox1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             ' Marking Enter as handled stops the beep; the search itself runs in KeyDown.
             e.Handled = True
         End If

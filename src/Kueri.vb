@@ -275,7 +275,7 @@ Public Class kueri
 
     Private Sub EditBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles EditBox1.KeyPress
         'エンターの音を消す
-        If e.KeyChar = Chr(&HD) Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
         End If
     End Sub
@@ -316,7 +316,7 @@ Public Class kueri
 
     Private Sub EditBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles EditBox2.KeyPress
         'エンターの音を消す
-        If e.KeyChar = Chr(&HD) Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
         End If
     End Sub
