@@ -261,9 +261,9 @@ Public Class Form1
         Me.Width = GetIni("設定", "画面幅", CStr(300), SettingIni)
 
         'Amazon選択
-        Dim IndChekc As Integer = GetIni("設定", "Amazon", CStr(0), SettingIni)
+        Dim IndCheck As Integer = GetIni("設定", "Amazon", CStr(0), SettingIni)
         ' The saved value is a 0-based index into the designer's category list.
-        Dim AmazonPos As ToolStripMenuItem = ToolStripSplitButton1.DropDownItems(IndChekc)
+        Dim AmazonPos As ToolStripMenuItem = ToolStripSplitButton1.DropDownItems(IndCheck)
         ToolStripSplitButton1.ToolTipText = "Amazon(" & AmazonPos.Text & ")"
         ToolStripSplitButton1.Tag = AmazonPos.Tag
         AmazonPos.Checked = True

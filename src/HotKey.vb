@@ -41,7 +41,7 @@ Public Class HotKey
         ModList.Add(New String() {HotInfo.GesOnOf, "GesOnOf"})
         For Each ModKey As String() In ModList
             modifiers = 0
-            Dim keyName2 As Keys = Nothing
+            Dim KeyCode As Keys = Nothing
             If ModKey(0) Like "*+*" Then
                 ' Removes the spaces around "+" so that Split yields bare names. For example,
                 ' "Ctrl + Shift + S" becomes {"Ctrl","Shift","S"}, which gives modifiers 2+4=6.
@@ -62,16 +62,16 @@ Public Class HotKey
                 ' The last part is always taken as the key itself. Earlier parts that are not
                 ' modifier names add nothing.
                 parts(parts.Count - 1) = Methods.StrKeyReN(parts(parts.Count - 1))
-                keyName2 = Methods.StrKeyToKey(parts(parts.Count - 1))
+                KeyCode = Methods.StrKeyToKey(parts(parts.Count - 1))
             Else
                 ' A setting without "+" is converted as a single key with no modifiers.
                 modifiers = 0
                 Dim aConv As New KeysConverter
-                keyName2 = aConv.ConvertFromString(ModKey(0))
+                KeyCode = aConv.ConvertFromString(ModKey(0))
             End If
             ' A key equal to F3 Or F17 also registers F2 Or F17 and F6 Or F17 under the same
             ' action name, so each of them fires that action.
-            If keyName2 = (Keys.F3 Or Keys.F17) Then
+            If KeyCode = (Keys.F3 Or Keys.F17) Then
                 ' A new GUID string gives a new global atom, which serves as a unique hotkey id.
                 ' It is stored as a string beside the action name.
                 hotkeyID = GlobalAddAtom(Guid.NewGuid.ToString)
@@ -86,7 +86,7 @@ Public Class HotKey
             End If
             hotkeyID = GlobalAddAtom(Guid.NewGuid.ToString)
             HotID.Add(New String() {hotkeyID, ModKey(1)})
-            RegisterHotKey(MyBase.Handle, hotkeyID, modifiers, keyName2)
+            RegisterHotKey(MyBase.Handle, hotkeyID, modifiers, KeyCode)
         Next
     End Sub
 
