@@ -105,7 +105,7 @@ Public Class Methods
                              lParam)
         End If
 
-        'lParamをKEYBOARDHOOKSTRUCT構造体に変換
+        'lParamをKBDLLHOOKSTRUCT構造体に変換
         Dim kbhs As KeyboardLLHookStruct = New KeyboardLLHookStruct()
         kbhs = DirectCast(Marshal.PtrToStructure(lParam, kbhs.GetType()), _
             KeyboardLLHookStruct)
@@ -241,7 +241,7 @@ Public Class Methods
                                ByVal wParam As IntPtr, _
                                ByVal lParam As IntPtr) As Integer
 
-        'lParamをKEYBOARDHOOKSTRUCT構造体に変換
+        'lParamをKBDLLHOOKSTRUCT構造体に変換
         Dim kbhs As KeyboardLLHookStruct = New KeyboardLLHookStruct()
         kbhs = DirectCast(Marshal.PtrToStructure(lParam, kbhs.GetType()), _
             KeyboardLLHookStruct)
