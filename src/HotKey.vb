@@ -28,11 +28,7 @@ Public Class HotKey
     ''' </summary>
     Public Overridable Sub NewHotKey(ByVal HotInfo As Form1.HotKeyInfo)
         Dim modifiers As Integer
-        For Each Key As String() In HotID
-            UnregisterHotKey(MyBase.Handle, CShort(Key(0)))
-            GlobalDeleteAtom(Key(0))
-        Next
-        HotID.Clear()
+        UnHotKey()
         Dim ModList As New ArrayList
         ModList.Add(New String() {HotInfo.CapFull, "CapFull"})
         ModList.Add(New String() {HotInfo.CapActi, "CapActi"})
