@@ -155,11 +155,10 @@ Public Class Favicon
             RegexOptions.IgnoreCase Or RegexOptions.Compiled _
         )
 
-        If mr1.Match(HtmlStr).Groups(1).Value Like "http:*" Or mr1.Match(HtmlStr).Groups(1).Value Like "https:*" Or _
-            mr1.Match(HtmlStr).Groups(1).Value Like "//*" Then
-            List.Add(New Uri(New Uri(FavURL), mr1.Match(HtmlStr).Groups(1).Value).AbsoluteUri)
+        Dim tempg As String = mr1.Match(HtmlStr).Groups(1).Value
+        If tempg Like "http:*" Or tempg Like "https:*" Or tempg Like "//*" Then
+            List.Add(New Uri(New Uri(FavURL), tempg).AbsoluteUri)
         Else
-            Dim tempg As String = mr1.Match(HtmlStr).Groups(1).Value
             If tempg.IndexOf("/") = 0 Then
                 ' The leading slash is dropped because every prefix built below already ends in
                 ' "/".
