@@ -103,6 +103,14 @@ Public Class Form1
 
 #Region "ロード"
 
+    ''' <summary>
+    ''' A browser's picture for the menu and the options list: its file's icon, or the Blank picture
+    ''' when the file is gone (the entry is kept).
+    ''' </summary>
+    Friend Shared Function BrowserImage(ByVal BrowserPath As String) As Image
+        Return If(File.Exists(BrowserPath), Icon.ExtractAssociatedIcon(BrowserPath).ToBitmap, My.Resources.Blank)
+    End Function
+
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles MyBase.Load
 
@@ -221,8 +229,7 @@ Public Class Form1
 
             '一覧にブラウザを追加
             Dim ReadText As String = Path.GetFileNameWithoutExtension(ReadBrowser)
-            ' A browser that is gone keeps its entry, with the blank picture.
-            Dim LoadImage As Image = If(File.Exists(ReadBrowser), Icon.ExtractAssociatedIcon(ReadBrowser).ToBitmap, My.Resources.Blank)
+            Dim LoadImage As Image = BrowserImage(ReadBrowser)
             B_MenuItem.Tag = ReadBrowser
             B_MenuItem.Text = ReadText
             B_MenuItem.Image = LoadImage

@@ -54,8 +54,7 @@ Public Class Options
         Browser = New List(Of String)(Form1.OInfo.Browser)
         Dim ii As Integer
         For Each st As String In Browser
-            ' A browser that is gone keeps its entry, with the blank picture.
-            Dim ic As Image = If(File.Exists(st), Icon.ExtractAssociatedIcon(st).ToBitmap, My.Resources.Blank)
+            Dim ic As Image = Form1.BrowserImage(st)
             ImageBrowser.Images.Add(ic)
             Dim path1 As String = System.IO.Path.GetFileNameWithoutExtension(st)
             ComboBrowser.Items.Add(path1)
@@ -106,7 +105,7 @@ Public Class Options
                 Dim path1 As String = System.IO.Path.GetFileNameWithoutExtension(ST)
                 .DropDownItems.Add(path1)
                 .DropDownItems(ii).Tag = ST
-                Dim ic As Image = If(File.Exists(ST), Icon.ExtractAssociatedIcon(ST).ToBitmap, My.Resources.Blank)
+                Dim ic As Image = Form1.BrowserImage(ST)
                 .DropDownItems(ii).Image = ic
                 AddHandler .DropDownItems(ii).MouseDown, AddressOf Form1.MenuItem_MouseDown
             Next
